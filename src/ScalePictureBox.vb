@@ -61,9 +61,14 @@ Public Class ScalePictureBox
         ScaleY2 = ScaleHeight
         ' The gray fill has no effect while FillStyle is still Transparent.
         Me.FillColor = Color.Gray
-        ' Screen graphics: anything drawn through g is lost at the next repaint unless AutoRedraw
-        ' is on.
-        g = Me.CreateGraphics
+        ' g draws into the bitmap until the window exists; OnHandleCreated then turns it to the
+        ' screen, where anything drawn is lost at the next repaint unless AutoRedraw is on.
+        g = Graphics.FromImage(canvas)
+    End Sub
+
+    Protected Overrides Sub OnHandleCreated(ByVal e As System.EventArgs)
+        MyBase.OnHandleCreated(e)
+        If Not AutoRedrawSw Then AutoRedraw = False
     End Sub
 
 #Region "不要"
@@ -1482,7 +1487,9 @@ Public Class ScalePictureBox
                 g.SmoothingMode = SmoothingMode.HighQuality
             Else
                 Me.Image = canvas
-                g = Me.CreateGraphics
+                ' Making the window here, before the control is on its form, would give it a
+                ' window of its own outside the form.
+                g = If(IsHandleCreated, Me.CreateGraphics, Graphics.FromImage(canvas))
                 g.SmoothingMode = SmoothingMode.HighQuality
 
             End If

@@ -17,6 +17,42 @@ Module Helpers
     End Function
 
     ''' <summary>
+    ''' One column base as the program saves it: an H-150x150x7x10 column, four M20 SNR400B bolts
+    ''' (pattern H3, two in tension), la 160, base plate 200 x 200, Fc 18.
+    ''' </summary>
+    Sub SetSampleProject()
+        ProjectData = New ProjectDataType With {.Name = "テスト工事"}
+        MemListNum = 1
+        ReDim MemList(1)
+        MemList(1) = New MemList_type With {.Index = 1, .Type = 0, .H = 150, .B = 150, .Tw = 7, .Tf = 10, .Name = "H-150x150x7x10"}
+        ColBaseNum = 1
+        ReDim ColBase(1)
+        ColBase(1).Initialize()
+        With ColBase(1)
+            .Index = 1 : .Name = "P1" : .ColType = 1 : .ColIndex = 1
+            .BasePL.B = 200 : .BasePL.D = 200 : .RC.FC = 18
+            .Bolt.Index = 3 : .Bolt.Name = "M20" : .Bolt.Fai = 20 : .Bolt.KyoudoIndex = 1 : .Bolt.SekkeiKyoudo = 1
+            .Bolt.Pattern = 3 : .Bolt.la = 160 : .Bolt.X = 80 : .Bolt.Y(1) = 70 : .Bolt.T_Num = 2
+            .Bolt.a(1) = 300 : .Bolt.a(2) = 300 : .Bolt.a(3) = 300
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Saves the module's project to Path, lists it in GNTK.INI as the program does on exit, starts
+    ''' the main window and opens the file from File > 最近使ったデータ.
+    ''' </summary>
+    Function OpenFromRecentFiles(ByVal Path As String) As frmMain
+        DataFileIO("O", Path)
+        hisFileListNum = 1
+        hisFileList = {"", Path}
+        IniFileIO("O")
+        Dim frm As frmMain = StartMain()
+        frm.DataLst1.PerformClick()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>
     ''' Runs Answer on the next modal form of type T that opens (a dialog, MsgBox or InputBox),
     ''' from a timer that ticks inside its modal loop.
     ''' </summary>

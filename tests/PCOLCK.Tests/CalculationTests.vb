@@ -1,0 +1,55 @@
+Imports PCOLCK
+
+Public Class CalculationTests
+
+    Private ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "calc.pckd")
+
+    <Fact>
+    Public Sub OpenedColumnBase_IsDrawnAndChecked()
+        SetSampleProject()
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            ' The drawing is on the screen: the column is drawn in dark red.
+            Using shot As New Bitmap(frm.Pict.Width, frm.Pict.Height), g As Graphics = Graphics.FromImage(shot)
+                g.CopyFromScreen(frm.Pict.PointToScreen(Point.Empty), Point.Empty, shot.Size)
+                Assert.Contains(Enumerable.Range(0, shot.Width * shot.Height).Select(Function(i) shot.GetPixel(i Mod shot.Width, i \ shot.Width).ToArgb()), Function(c) c = Color.DarkRed.ToArgb())
+            End Using
+            Assert.Equal({"110.0", "73.3", "2.182", "OK"}, {frm.Lb21.Text, frm.Lb22.Text, frm.Lb23.Text, frm.Lb24.Text})
+            Assert.Equal(Color.LightGreen, frm.Lb24.BackColor)
+            Assert.Equal(4, frm.Grd1.Rows.Count)
+            Assert.Equal("(1)", frm.Grd1(1, 0))
+            Assert.Equal("113,601.7", frm.Grd1(1, 1))
+            Assert.Equal("NG", frm.Lb38.Text)
+            Assert.Equal(Color.Yellow, frm.Lb38.BackColor)
+            Assert.Equal({"8", "160", "既成品"}, {frm.Lb41.Text, frm.Lb42.Text, frm.Lb43.Text})
+            With ColBase(1).Result
+                Assert.True(.A_OK)
+                Assert.False(.C_OK)
+                Assert.Equal(3, .C_AcN)
+                Assert.True(.S_Kiseihin)
+            End With
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnchorShorterThanLe1_IsNGInYellow()
+        SetSampleProject()
+        ColBase(1).Bolt.la = 70
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.Equal("NG", frm.Lb24.Text)
+            Assert.Equal(Color.Yellow, frm.Lb21.BackColor)
+            Assert.False(ColBase(1).Result.A_OK)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnchorLongerThanTheListedMaximum_IsCustomMade()
+        SetSampleProject()
+        ColBase(1).Bolt.la = 200
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.Equal("特注品", frm.Lb43.Text)
+            Assert.Equal(Color.Yellow, frm.Lb43.BackColor)
+            Assert.False(ColBase(1).Result.S_Kiseihin)
+        End Using
+    End Sub
+
+End Class

@@ -103,12 +103,11 @@ Partial Public Class frmMain
     Private DownY As Single
 
     '---//寸法表示      2018-10-25
-    Private ClickX() As Single
+    Private ClickX(2) As Single
     ''' <summary>
-    ''' ClickX and ClickY are unsized until ReDim or assignment, and indexing either one before that
-    ''' throws NullReferenceException.
+    ''' ClickX and ClickY hold the last cursor position at index 0 and the clicked points at 1 and 2.
     ''' </summary>
-    Private ClickY() As Single
+    Private ClickY(2) As Single
     ''' <summary>
     ''' ClickNum starts at 0, and nothing ties it to the array lengths. Any index taken from it must
     ''' stay below the length of both ClickX and ClickY.

@@ -9,10 +9,7 @@ Public Class CalculationTests
         SetSampleProject()
         Using frm As frmMain = OpenFromRecentFiles(Path)
             ' The drawing is on the screen: the column is drawn in dark red.
-            Using shot As New Bitmap(frm.Pict.Width, frm.Pict.Height), g As Graphics = Graphics.FromImage(shot)
-                g.CopyFromScreen(frm.Pict.PointToScreen(Point.Empty), Point.Empty, shot.Size)
-                Assert.Contains(Enumerable.Range(0, shot.Width * shot.Height).Select(Function(i) shot.GetPixel(i Mod shot.Width, i \ shot.Width).ToArgb()), Function(c) c = Color.DarkRed.ToArgb())
-            End Using
+            Assert.True(ShownOnScreen(frm.Pict, Color.DarkRed))
             Assert.Equal({"110.0", "73.3", "2.182", "OK"}, {frm.Lb21.Text, frm.Lb22.Text, frm.Lb23.Text, frm.Lb24.Text})
             Assert.Equal(Color.LightGreen, frm.Lb24.BackColor)
             Assert.Equal(4, frm.Grd1.Rows.Count)

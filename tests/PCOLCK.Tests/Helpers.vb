@@ -52,6 +52,21 @@ Module Helpers
         Return frm
     End Function
 
+    ''' <summary>True when some pixel of the control on the screen is near the colour C (lines are smoothed).</summary>
+    Function ShownOnScreen(ByVal Ctrl As Control, ByVal C As Color) As Boolean
+        Using shot As New Bitmap(Ctrl.Width, Ctrl.Height), g As Graphics = Graphics.FromImage(shot)
+            g.CopyFromScreen(Ctrl.PointToScreen(Point.Empty), Point.Empty, shot.Size)
+            Return Enumerable.Range(0, shot.Width * shot.Height).Select(Function(i) shot.GetPixel(i Mod shot.Width, i \ shot.Width)).
+                Any(Function(p) Math.Abs(CInt(p.R) - C.R) + Math.Abs(CInt(p.G) - C.G) + Math.Abs(CInt(p.B) - C.B) < 60)
+        End Using
+    End Function
+
+    ''' <summary>Raises a mouse event of the control (such as "OnMouseDown") at pixel (X, Y).</summary>
+    Sub Mouse(ByVal Ctrl As Control, ByVal EventName As String, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
+        GetType(Control).GetMethod(EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(Ctrl, {New MouseEventArgs(Button, 1, X, Y, 0)})
+    End Sub
+
     ''' <summary>
     ''' Runs Answer on the next modal form of type T that opens (a dialog, MsgBox or InputBox),
     ''' from a timer that ticks inside its modal loop.

@@ -1,0 +1,17 @@
+Imports PCOLCK
+
+Public Class MeasureTests
+
+    <Fact>
+    Public Sub DistanceMeasure_DrawsItsLineFromTheFirstPointToTheClick()
+        SetSampleProject()
+        Using frm As frmMain = OpenFromRecentFiles(IO.Path.Combine(IO.Path.GetTempPath(), "measure.pckd"))
+            Mouse(frm.Pict, "OnMouseMove", MouseButtons.None, 40, 40)
+            frm.MesureDistance.PerformClick()
+            Mouse(frm.Pict, "OnMouseMove", MouseButtons.None, 200, 300)
+            Mouse(frm.Pict, "OnMouseDown", MouseButtons.Left, 200, 300)
+            Assert.True(ShownOnScreen(frm.Pict, Color.DarkGreen))
+        End Using
+    End Sub
+
+End Class

@@ -304,7 +304,7 @@ Public Class C1FlexGrid
         MyBase.OnMouseDown(e)
         Focus()
         Dim r, c As Integer
-        If HitTest(e.Location, r, c) Then [Select](r, c)
+        If e.Button = MouseButtons.Left AndAlso HitTest(e.Location, r, c) Then [Select](r, c)
     End Sub
 
     ''' <summary>A double-click edits the current data cell in place unless BeforeEdit cancels.</summary>

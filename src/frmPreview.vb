@@ -659,6 +659,9 @@ Public Class frmPreview
             Me.PrintDocument1 = pdDlg.Document
 
             '印刷実行
+            ' The preview leaves its own controller on the document, which would print into the
+            ' preview again.
+            Me.PrintDocument1.PrintController = New Printing.StandardPrintController()
             Me.PrintDocument1.Print()
             '印刷後は設定を全てに戻す
             Me.PrintDocument1.DefaultPageSettings.PrinterSettings.PrintRange = Printing.PrintRange.AllPages

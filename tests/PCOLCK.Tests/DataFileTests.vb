@@ -32,4 +32,37 @@ Public Class DataFileTests
         File.Delete(path)
     End Sub
 
+    <Fact>
+    Public Sub VersionOneFile_IsConvertedOnOpen()
+        ' A file as version 1 wrote it: version 1.0 at byte 11, the offset table at byte 31, and
+        ' column bases without the foundation fields.
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "v1.pckd")
+        File.Delete(path)
+        Dim old As New ColbaseDataType_V1
+        old.Initialize()
+        old.Name = "旧P1" : old.ColType = 1 : old.ColIndex = 1
+        old.Bolt.la = 300 : old.Bolt.a = {0, 120, 150}
+        Dim offsets(100) As Integer
+        Dim f As Integer = FreeFile()
+        FileOpen(f, path, OpenMode.Binary)
+        FilePut(f, 1.0F, 11)
+        FilePut(f, 0, 21)
+        FilePut(f, offsets, 31)
+        offsets(1) = CInt(Seek(f)) : FilePut(f, New ProjectDataType With {.Name = "旧工事"}, offsets(1))
+        offsets(10) = CInt(Seek(f)) : FilePut(f, 1, offsets(10))
+        FilePut(f, old)
+        FilePut(f, offsets, 31)
+        FileClose(f)
+
+        DataFileIO("I", path)
+
+        Assert.Equal("旧工事", ProjectData.Name)
+        Assert.Equal(1, ColBaseNum)
+        Assert.Equal("旧P1", ColBase(1).Name)
+        Assert.Equal(0, ColBase(1).KisoType)
+        Assert.Equal(300.0F, ColBase(1).Bolt.la)
+        Assert.Equal({0.0F, 120.0F, 150.0F, 120.0F}, ColBase(1).Bolt.a)
+        File.Delete(path)
+    End Sub
+
 End Class

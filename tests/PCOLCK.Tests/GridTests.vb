@@ -12,7 +12,7 @@ Public Class GridTests
             WhenShown(Of dlgBoltList)(Sub(d)
                                           rows = d.Grd1.Rows.Count
                                           name = d.Grd1(6, 0)
-                                          Mouse(d.Grd1, "OnDoubleClick", MouseButtons.Left, 0, 0)
+                                          Fire(d.Grd1, "OnDoubleClick")
                                           editors = d.Grd1.Controls.Count
                                           WhenShown(Of Form)(Sub(m) m.Close())
                                           d.menuCopy.PerformClick()

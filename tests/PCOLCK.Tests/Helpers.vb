@@ -61,11 +61,15 @@ Module Helpers
         End Using
     End Function
 
-    ''' <summary>Raises a mouse event of the control (such as "OnMouseDown") at pixel (X, Y).</summary>
-    Sub Mouse(ByVal Ctrl As Control, ByVal EventName As String, ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer)
-        GetType(Control).GetMethod(EventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(Ctrl, {New MouseEventArgs(Button, 1, X, Y, 0)})
+    ''' <summary>Raises an event of the control through its On... method, as the window would.</summary>
+    Sub Fire(ByVal Ctrl As Control, ByVal OnEventName As String, Optional ByVal Args As EventArgs = Nothing)
+        GetType(Control).GetMethod(OnEventName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(Ctrl, {If(Args, EventArgs.Empty)})
     End Sub
+
+    Function MouseAt(ByVal Button As MouseButtons, ByVal X As Integer, ByVal Y As Integer) As MouseEventArgs
+        Return New MouseEventArgs(Button, 1, X, Y, 0)
+    End Function
 
     ''' <summary>
     ''' Runs Answer on the next modal form of type T that opens (a dialog, MsgBox or InputBox),
@@ -81,6 +85,22 @@ Module Helpers
                                 Answer(f)
                             End Sub
         tm.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next modal form (an InputBox) with Answer and OK, or with Cancel when Answer is
+    ''' Nothing; BeforeAnswer runs first.
+    ''' </summary>
+    Sub AnswerInputBox(ByVal Answer As String, Optional ByVal BeforeAnswer As Action = Nothing)
+        WhenShown(Of Form)(Sub(f)
+                               If BeforeAnswer IsNot Nothing Then BeforeAnswer()
+                               If Answer Is Nothing Then
+                                   f.CancelButton.PerformClick()
+                               Else
+                                   f.Controls.OfType(Of TextBox)().First().Text = Answer
+                                   f.AcceptButton.PerformClick()
+                               End If
+                           End Sub)
     End Sub
 
 End Module

@@ -6,10 +6,10 @@ Public Class MeasureTests
     Public Sub DistanceMeasure_DrawsItsLineFromTheFirstPointToTheClick()
         SetSampleProject()
         Using frm As frmMain = OpenFromRecentFiles(IO.Path.Combine(IO.Path.GetTempPath(), "measure.pckd"))
-            Mouse(frm.Pict, "OnMouseMove", MouseButtons.None, 40, 40)
+            Fire(frm.Pict, "OnMouseMove", MouseAt(MouseButtons.None, 40, 40))
             frm.MesureDistance.PerformClick()
-            Mouse(frm.Pict, "OnMouseMove", MouseButtons.None, 200, 300)
-            Mouse(frm.Pict, "OnMouseDown", MouseButtons.Left, 200, 300)
+            Fire(frm.Pict, "OnMouseMove", MouseAt(MouseButtons.None, 200, 300))
+            Fire(frm.Pict, "OnMouseDown", MouseAt(MouseButtons.Left, 200, 300))
             Assert.True(ShownOnScreen(frm.Pict, Color.DarkGreen))
         End Using
     End Sub

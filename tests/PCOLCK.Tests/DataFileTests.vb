@@ -33,6 +33,19 @@ Public Class DataFileTests
     End Sub
 
     <Fact>
+    Public Sub DroppedFile_IsOpened()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "drop.pckd")
+        SetSampleProject()
+        DataFileIO("O", path)
+        Using frm As frmMain = StartMain()
+            Dim drop As New DataObject(DataFormats.FileDrop, {path})
+            Fire(frm, "OnDragDrop", New DragEventArgs(drop, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            Assert.Equal(path, DataFile)
+            Assert.Equal({"P1"}, frm.ListBox1.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub VersionOneFile_IsConvertedOnOpen()
         ' A file as version 1 wrote it: version 1.0 at byte 11, the offset table at byte 31, and
         ' column bases without the foundation fields.

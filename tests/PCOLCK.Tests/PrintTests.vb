@@ -17,7 +17,7 @@ Public Class PrintTests
     <Fact>
     Public Sub Print_WritesOnePagePerColumnBaseThroughThePrintQueue()
         SetTwoColumnBases()
-        Dim pdfFolder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+        Dim pdfFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Directory.CreateDirectory(pdfFolder)
         Dim before As String() = Directory.GetFiles(pdfFolder)
         Using frm As frmMain = OpenFromRecentFiles(Path)

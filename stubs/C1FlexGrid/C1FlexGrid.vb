@@ -283,15 +283,7 @@ Public Class C1FlexGrid
                     If isFixed Then g.FillRectangle(fixedBrush, rc)
                     g.DrawRectangle(Pens.DarkGray, rc)
                     fmt.Alignment = If(isFixed, StringAlignment.Center, CellAlignment)
-                    Dim text As String = Convert.ToString(Item(r, c))
-                    If UseCompatibleTextRendering Then
-                        g.DrawString(text, Font, textBrush, rc, fmt)
-                    Else
-                        Dim flags As TextFormatFlags = TextFormatFlags.VerticalCenter Or
-                            If(fmt.Alignment = StringAlignment.Center, TextFormatFlags.HorizontalCenter,
-                               If(fmt.Alignment = StringAlignment.Far, TextFormatFlags.Right, TextFormatFlags.Left))
-                        TextRenderer.DrawText(g, text, Font, rc, ForeColor, flags)
-                    End If
+                    g.DrawString(Convert.ToString(Item(r, c)), Font, textBrush, rc, fmt)
                 Next
             Next
         End Using

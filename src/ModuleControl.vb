@@ -36,14 +36,5 @@ Module ModuleControl
             .Enabled = True
         End With
     End Sub
-    ''' <summary>
-    ''' True when the box holds a positive value; otherwise asks for Name and puts the focus there.
-    ''' </summary>
-    Function CheckInput(ByVal Box As NumTextBox, ByVal Name As String) As Boolean
-        If Box.Value > 0 Then Return True
-        MsgBox(Name & "を入力して下さい。", MsgBoxStyle.Exclamation)
-        Box.Focus()
-        Return False
-    End Function
 
 End Module

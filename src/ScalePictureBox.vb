@@ -68,7 +68,7 @@ Public Class ScalePictureBox
 
     Protected Overrides Sub OnHandleCreated(ByVal e As System.EventArgs)
         MyBase.OnHandleCreated(e)
-        If Not AutoRedrawSw Then AutoRedraw = False
+        If Not AutoRedrawSw Then g = Me.CreateGraphics : g.SmoothingMode = SmoothingMode.HighQuality
     End Sub
 
 #Region "不要"

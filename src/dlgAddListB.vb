@@ -9,8 +9,9 @@ Public Class dlgAddListB
         Me.Tag = ""
 
         If sender.name = "Button1" Then
-            If Not CheckInput(NumTextBox1, "H") OrElse Not CheckInput(NumTextBox2, "B") OrElse _
-               Not CheckInput(NumTextBox3, "t") Then Exit Sub
+            If NumTextBox1.Value <= 0 Then MsgBox("Hを入力して下さい。", MsgBoxStyle.Exclamation) : NumTextBox1.Focus() : Exit Sub
+            If NumTextBox2.Value <= 0 Then MsgBox("Bを入力して下さい。", MsgBoxStyle.Exclamation) : NumTextBox2.Focus() : Exit Sub
+            If NumTextBox3.Value <= 0 Then MsgBox("tを入力して下さい。", MsgBoxStyle.Exclamation) : NumTextBox3.Focus() : Exit Sub
             Me.Tag = "OK"
         End If
 

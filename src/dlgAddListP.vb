@@ -9,7 +9,8 @@ Public Class dlgAddListP
         Me.Tag = ""
 
         If sender.name = "Button1" Then
-            If Not CheckInput(NumTextBox1, "D") OrElse Not CheckInput(NumTextBox2, "t") Then Exit Sub
+            If NumTextBox1.Value <= 0 Then MsgBox("Dを入力して下さい。", MsgBoxStyle.Exclamation) : NumTextBox1.Focus() : Exit Sub
+            If NumTextBox2.Value <= 0 Then MsgBox("tを入力して下さい。", MsgBoxStyle.Exclamation) : NumTextBox2.Focus() : Exit Sub
             Me.Tag = "OK"
         End If
 

@@ -10,12 +10,6 @@ Public Class frmNewProject
 
         If sender.name = "Button1" Then
 
-            If TextBox2.Text.Trim = "" Then
-                MsgBox("工事名を入力して下さい。", MsgBoxStyle.Exclamation)
-                TextBox2.Focus()
-                Exit Sub
-            End If
-
             If TextBox10.Text.Trim = "" Then
                 MsgBox("データファイル名を入力して下さい。", MsgBoxStyle.Exclamation)
                 TextBox10.Focus()

@@ -5,22 +5,18 @@
 Imports System.ComponentModel
 
 Public Enum AllowMergingEnum
-    None
     Free
 End Enum
 
 Public Enum FocusRectEnum
     None
-    Light
 End Enum
 
 Public Enum HighLightEnum
-    Always
     Never
 End Enum
 
 Public Enum SelectionModeEnum
-    [Default]
     Cell
 End Enum
 
@@ -34,14 +30,7 @@ End Namespace
 Public Class RowColEventArgs
     Inherits EventArgs
 
-    Public ReadOnly Property Row As Integer
-    Public ReadOnly Property Col As Integer
     Public Property Cancel As Boolean
-
-    Public Sub New(ByVal row As Integer, ByVal col As Integer)
-        Me.Row = row
-        Me.Col = col
-    End Sub
 End Class
 
 Public Class Row
@@ -104,7 +93,6 @@ Public Class RowCollection
 End Class
 
 Public Class Column
-    Public Property Caption As String = ""
     Public Property Width As Integer = 60
 End Class
 
@@ -124,7 +112,6 @@ Public Class ColumnCollection
     End Property
 End Class
 
-<ToolboxItem(True)>
 Public Class C1FlexGrid
     Inherits Control
     Implements ISupportInitialize
@@ -182,10 +169,8 @@ Public Class C1FlexGrid
             Cols.Items.Clear()
             For Each part As String In value.Split(";"c)
                 Dim fields As String() = part.Split(New Char() {","c}, 2)
-                Dim c As New Column With {.Width = Integer.Parse(fields(0))}
-                If fields.Length > 1 Then c.Caption = fields(1)
-                Cols.Items.Add(c)
-                Rows(0).Values(Cols.Count - 1) = c.Caption
+                Cols.Items.Add(New Column With {.Width = Integer.Parse(fields(0))})
+                Rows(0).Values(Cols.Count - 1) = If(fields.Length > 1, fields(1), "")
             Next
             Invalidate()
         End Set
@@ -303,7 +288,7 @@ Public Class C1FlexGrid
     Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
         MyBase.OnDoubleClick(e)
         If Row < 1 OrElse Col < 1 OrElse Row >= Rows.Count OrElse Col >= Cols.Count Then Exit Sub
-        Dim args As New RowColEventArgs(Row, Col)
+        Dim args As New RowColEventArgs()
         RaiseEvent BeforeEdit(Me, args)
         If args.Cancel Then Exit Sub
         Editor = New TextBox With {.Bounds = CellBounds(Row, Col), .Font = Font, .Text = Convert.ToString(Item(Row, Col)), .Tag = New Point(Col, Row)}

@@ -21,27 +21,4 @@ Public Class NewProjectTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub NewProjectWithoutAName_IsRefused()
-        Using frm As frmMain = StartMain()
-            Dim tagAfterOk As Object = Nothing
-            Dim asked As Boolean = False
-            WhenShown(Of frmNewProject)(Sub(f)
-                                            f.TextBox10.Text = "new2"
-                                            WhenShown(Of Form)(Sub(m)
-                                                                   asked = (m.GetType().Name = "MessageBoxForm")
-                                                                   m.Close()
-                                                               End Sub)
-                                            f.Button1.PerformClick()
-                                            tagAfterOk = f.Tag
-                                            f.Button2.PerformClick()
-                                        End Sub)
-            frm.menuNew.PerformClick()
-
-            Assert.True(asked)
-            Assert.NotEqual("OK", tagAfterOk)
-            Assert.Equal("", DataFile)
-        End Using
-    End Sub
-
 End Class

@@ -39,6 +39,11 @@ Public Class PrintTests
         Threading.Thread.Sleep(500)
         Dim content As String = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf))
         Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(content, "/Type\s*/Page[^s]").Count)
+        ' The page numbers at the foot of each page are on the paper, both at the same place.
+        Dim text As String = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
+        Dim numbers = System.Text.RegularExpressions.Regex.Matches(text, "yMin=""([\d.]+)""[^>]*>\([12]/2\)<")
+        Assert.Equal(2, numbers.Count)
+        Assert.Equal(Val(numbers(0).Groups(1).Value), Val(numbers(1).Groups(1).Value), 0)
     End Sub
 
     <Fact>

@@ -278,13 +278,12 @@ Partial Public Class frmMain
                     If sender.name = "Button3" Then
                         '-- 上移動
                         If .SelectedIndex > 0 Then
-                            ' Only the list order changes here; the ColBase entries and their
-                            ' indices stay where they are.
                             Dim itm As ModuleControl.ItemData = .Items(.SelectedIndex)
                             .Items(.SelectedIndex) = .Items(.SelectedIndex - 1)
                             .Items(.SelectedIndex - 1) = itm
                             ' The selection follows the moved entry.
                             .SelectedIndex = .SelectedIndex - 1
+                            ColBaseFromList()
                         End If
                     Else
                         '-- 下移動
@@ -293,6 +292,7 @@ Partial Public Class frmMain
                             .Items(.SelectedIndex) = .Items(.SelectedIndex + 1)
                             .Items(.SelectedIndex + 1) = itm
                             .SelectedIndex = .SelectedIndex + 1
+                            ColBaseFromList()
                         End If
                     End If
 
@@ -303,6 +303,22 @@ Partial Public Class frmMain
                 Me.Refresh()
             End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts ColBase in the order of ListBox1 after a move or delete, numbers the list IDs from 1
+    ''' again and points SelectColBaseIndex at the selected base, or 0 when it was deleted.
+    ''' </summary>
+    Private Sub ColBaseFromList()
+        Dim NewColBase(ListBox1.Items.Count) As ColbaseDataType
+        Dim NewSelect As Integer = 0
+        For i As Integer = 1 To ListBox1.Items.Count
+            Dim itm As ModuleControl.ItemData = ListBox1.Items(i - 1)
+            NewColBase(i) = ColBase(itm.ID)
+            If itm.ID = SelectColBaseIndex Then NewSelect = i
+            ListBox1.Items(i - 1) = New ModuleControl.ItemData(itm.Text, i)
+        Next
+        ColBase = NewColBase : ColBaseNum = ListBox1.Items.Count : SelectColBaseIndex = NewSelect
     End Sub
 #End Region
 #Region "リストから選択"
@@ -365,8 +381,9 @@ L_EXIT:
                     ' The position is saved before removal so that the item sliding into that slot
                     ' becomes selected. Removing the last item leaves nothing selected.
                     Dim pos As Short = .SelectedIndex
-                    ' Only the list entry is removed here; ColBase is not changed by this handler.
                     .Items.Remove(.SelectedItem)
+                    ColBaseFromList()
+                    EditData = True
                     .Enabled = True
                     If .Items.Count > 0 Then
                         If pos <= .Items.Count - 1 Then

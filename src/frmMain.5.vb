@@ -234,6 +234,7 @@ Partial Public Class frmMain
             End If
         End If
         '新規作成
+        frmNewProject.Tag = ""
         frmNewProject.ShowDialog(Me)
         ' The new-project dialog reports acceptance through Tag = "OK"; anything else counts as
         ' cancel.
@@ -263,6 +264,7 @@ Partial Public Class frmMain
         ColBaseNum = 0
         ' Column bases are dropped before ClearForm so nothing old is redrawn.
         ColBase = Nothing
+        ListBox1.Items.Clear() : SelectColBaseIndex = 0
         Call ClearForm()
 
         Pict.Visible = Edtf

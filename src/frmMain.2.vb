@@ -6,9 +6,9 @@ Partial Public Class frmMain
     '------------------------------------------------------------------------------------
     '   フォーム閉じる前処理
     '------------------------------------------------------------------------------------
-    Private Sub Form_FormClosed(ByVal sender As Object, _
-                ByVal e As System.Windows.Forms.FormClosedEventArgs) _
-                Handles Me.FormClosed
+    Private Sub Form_FormClosing(ByVal sender As Object, _
+                ByVal e As System.Windows.Forms.FormClosingEventArgs) _
+                Handles Me.FormClosing
 
         '----- データが表示されていて更新している場合は確認する
 
@@ -24,9 +24,9 @@ Partial Public Class frmMain
                 SetFileHistory(DataFile)                                    ' 履歴ファイル処理
                 EditData = False
             ElseIf ret = vbCancel Then
-                ' Cancel returns before IniFileIO, so the settings are not recorded either. Yes
-                ' and No both fall through to the settings write.
-                Exit Sub                                                ' キャンセルは中止
+                ' Cancel keeps the program open and returns before IniFileIO, so the settings are
+                ' not recorded either. Yes and No both fall through to the settings write.
+                e.Cancel = True : Exit Sub                              ' キャンセルは中止
             End If
         End If
 

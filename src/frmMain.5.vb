@@ -413,9 +413,9 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Names are compared case-insensitively. A match is moved to slot 1 by adjacent swaps and not
-    ''' appended again. For example, [A,B,C] with C reopened becomes [C,A,B]. A new name is appended
-    ''' at the end. Slot 0 is unused, and the function always returns 0.
+    ''' Names are compared case-insensitively. A match is moved to the last slot, which the menu lists
+    ''' first, by adjacent swaps and not appended again. For example, [A,B,C] with A reopened becomes
+    ''' [B,C,A]. A new name is appended at the end. Slot 0 is unused, and the function always returns 0.
     ''' </summary>
     Private Function SetFileHistory(ByVal F As String) As Integer
         '----------------------
@@ -427,8 +427,8 @@ Partial Public Class frmMain
             If F.ToUpper = hisFileList(i).ToUpper Then
                 '---- 最初に持って来る
                 F = ""
-                For j = i To 2 Step -1
-                    Call Swap(hisFileList(j), hisFileList(j - 1))
+                For j = i To s - 1
+                    Call Swap(hisFileList(j), hisFileList(j + 1))
                 Next
                 Exit For
             End If
@@ -833,6 +833,7 @@ Partial Public Class frmMain
         If s = "" Then Exit Sub
         ProjectData.Name = s
         MessageLabel.Text = s
+        EditData = True
     End Sub
 
     Private Sub DispSunpou_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _

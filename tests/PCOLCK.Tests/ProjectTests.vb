@@ -20,6 +20,7 @@ Public Class ProjectTests
             frm.MessageLabel.PerformClick()
             Assert.Equal("改修工事", ProjectData.Name)
             Assert.Equal("改修工事", frm.MessageLabel.Text)
+            Assert.True(EditData)
         End Using
     End Sub
 
@@ -41,6 +42,38 @@ Public Class ProjectTests
         Assert.Equal(IO.Path.GetDirectoryName(Path), DataPath)
         DataFileIO("I", Path)
         Assert.Equal(24, ColBase(1).RC.FC)
+    End Sub
+
+    <Fact>
+    Public Sub CancelOnTheSavePrompt_KeepsTheProgramOpen()
+        SetSampleProject()
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            frm.ComboBox6.SelectedIndex = 2
+            WhenShown(Of Form)(Sub(save) save.CancelButton.PerformClick())
+            frm.Close()
+            Assert.True(frm.Visible)
+            Assert.True(EditData)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SavingTheOldestFileAgain_PutsItAtTheTopOfTheRecentFiles()
+        SetSampleProject()
+        Dim files As String() = {"", "", "", ""}
+        For i As Integer = 1 To 3
+            files(i) = IO.Path.Combine(IO.Path.GetTempPath(), "history" & i & ".pckd")
+            DataFileIO("O", files(i))
+        Next
+        hisFileListNum = 3
+        hisFileList = files
+        IniFileIO("O")
+        Using frm As frmMain = StartMain()
+            Assert.Equal(files(1), frm.DataLst3.Tag)
+            frm.DataLst3.PerformClick()
+            WhenShown(Of Form)(Sub(m) m.AcceptButton.PerformClick())
+            frm.menuSave.PerformClick()
+            Assert.Equal(files(1), frm.DataLst1.Tag)
+        End Using
     End Sub
 
 End Class

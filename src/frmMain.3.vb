@@ -142,6 +142,7 @@ Partial Public Class frmMain
 					' The label shows the 8d minimum only for a bolt index inside 1..BoltListNum.
 					Dim wlowVal As Single = 8 * BoltList(.Index).d
 					Label105.Text = "8d以上(≧" & wlowVal.ToString & "mm)"
+					LbLow = wlowVal
 				Else
 					Label105.Text = "8d以上"
 				End If
@@ -167,9 +168,15 @@ Partial Public Class frmMain
 					Next
 					ComboBox7.SelectedIndex = SelItemNum
 					ComboBox7.Enabled = True
+					Dim nx As Integer = 0, ny As Integer = 0
+					Call BoltPatternNxNy(Indx, nx, ny)
+					NumTextBoxX.Visible = (nx > 1) : NumTextBoxY1.Visible = (ny > 1)
 				End If
 
+				' Combobox5_Items proposes a D; a D that is stored is kept.
+				Dim wD As Single = .D
 				Call Combobox5_Items(Indx)
+				If wD <> 0 Then .D = wD : NumTextBoxD.Text = wD
 
 				List_Index(ComboBox5, .T_Num)
 			End With
@@ -231,6 +238,7 @@ Partial Public Class frmMain
 		Lb41.Text = ""
 		Lb42.Text = ""
 		Lb43.Text = ""
+		Grd1.Rows.Count = 1
 	End Sub
 	Private Sub RadioButton_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.CheckedChanged, RadioButton2.CheckedChanged, RadioButton3.CheckedChanged
 
@@ -588,11 +596,13 @@ LABEL_EXIT:
 						.D = NumTextBoxD.Value
 						' Setting index 0 throws when no count was added, for example when the
 						' pattern matches no branch. That case is ignored and the combo stays
-						' empty.
+						' empty. The stored count stays chosen where the new list has it.
 						Try
 							ComboBox5.SelectedIndex = 0
 						Catch ex As Exception
 						End Try
+						List_Index(ComboBox5, .T_Num)
+						.T_Num = Item_Data(ComboBox5)
 						ComboBox5.Enabled = True
 					End With
 				End If
@@ -700,6 +710,10 @@ LABEL_EXIT:
 		If sender.enabled = False Then Exit Sub
 		If ComboBox4.SelectedIndex < 0 Then Exit Sub
 
+		Init_Combo(ComboBox1, -1)
+		Init_Combo(ComboBox2, -1)
+		Init_Combo(ComboBox3, -1)
+		Init_Text(NumTextBox1, "")
 		Init_Text(NumTextBoxX, "")
 		Init_Text(NumTextBoxY1, "")
 		Init_Text(NumTextBoxY2, "")

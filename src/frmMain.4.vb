@@ -388,7 +388,6 @@ L_EXIT:
                     If .Items.Count > 0 Then
                         If pos <= .Items.Count - 1 Then
                             .SelectedIndex = pos
-                            EditData = True
                         End If
                     End If
                 End With
@@ -594,7 +593,7 @@ L_EXIT:
                 With CType(sender, NumTextBox)
                     ' The value on entry is kept so that NumTextBox1 can be restored if the new
                     ' value is rejected on validation.
-                    Mototext = CSng(.text)
+                    Mototext = .Value
                 End With
             End If
         End If

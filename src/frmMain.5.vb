@@ -86,9 +86,10 @@ Partial Public Class frmMain
                         Lb33.Text = Fu.ToString("#0.0")
                     End If
                     Dim Ac As Double = 0
-                    Dim AcBuf(20) As Single
-                    ' Entries come back in AcBuf(1) to AcBuf(AcCnt). With AcBuf(20) there are
-                    ' slots 1 to 20, and slot 0 is unused.
+                    Dim AcBuf(100) As Single
+                    ' Entries come back in AcBuf(1) to AcBuf(AcCnt), and slot 0 is unused. Keisan_Ac
+                    ' numbers at most 100 areas, the slots of its label points AcX and AcY, as in
+                    ' the buffer that Draw passes.
                     Dim AcCnt As Integer = Keisan_Ac(Pict, AcBuf, Ac, False)
 
                     '***計算書で使用する

@@ -271,6 +271,8 @@ Partial Public Class frmMain
                 .KisoType = 2
                 If Kiso_B.Value <= 0 Then Kiso_B.Value = .BasePL.B + 200
             End If
+            ' The width shown is stored, unless a base is being loaded.
+            If Me.Enabled Then .KisoB = Kiso_B.Value
 
             ' The extra input is shown only for type 1.
             Label5.Visible = KisoType_1.Checked

@@ -49,4 +49,16 @@ Public Class CalculationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EightTensionedBolts_ListMoreThanTwentyAreas()
+        SetSampleProject()
+        With ColBase(1).Bolt
+            .Pattern = 5 : .T_Num = 8 : .la = 250 : .X = 400 : .Y(1) = 400 : .Y(2) = 400 : .Y(3) = 400
+        End With
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.True(frm.Grd1.Rows.Count > 21)
+            Assert.NotEqual("", frm.Lb35.Text)
+        End Using
+    End Sub
+
 End Class

@@ -58,7 +58,67 @@ Public Class EditTests
             frm.KisoType_1.Checked = True
             Assert.Equal(1, ColBase(1).KisoType)
             Assert.Equal("400", frm.Kiso_B.Text)
+            Assert.Equal(400.0F, ColBase(1).KisoB)
             Assert.True(frm.NumTextBoxA3.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SwitchingBases_ShowsTheStoredValues_AndKeepsTheLaCheck()
+        SetSampleProject()
+        ColBase(1).Bolt.T_Num = 4 : ColBase(1).Bolt.D = 300
+        ReDim Preserve ColBase(2)
+        ColBase(2) = ColBase(1).Clone()
+        ColBase(2).Name = "P2" : ColBase(2).Bolt.Pattern = 1
+        ColBaseNum = 2
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            frm.ListBox1.SelectedIndex = 1
+            Assert.False(frm.NumTextBoxX.Visible)
+            frm.ListBox1.SelectedIndex = 0
+            Assert.True(frm.NumTextBoxX.Visible)
+            Assert.Equal("300", frm.NumTextBoxD.Text)
+            Assert.Equal("4本", frm.ComboBox5.Text)
+
+            Fire(frm.NumTextBox1, "OnEnter")
+            frm.NumTextBox1.Text = "100"
+            Dim refused As Boolean = False
+            WhenShown(Of Form)(Sub(m)
+                                   refused = True
+                                   m.Close()
+                               End Sub)
+            Fire(frm.NumTextBox1, "OnValidated")
+            Assert.True(refused)
+            Assert.Equal(160.0F, ColBase(1).Bolt.la)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TensionBoltCount_FollowsPitchAndPatternChanges_AndAMemberChangeClearsTheBolt()
+        SetSampleProject()
+        ColBase(1).Bolt.T_Num = 4
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Fire(frm.NumTextBoxY1, "OnValidated")
+            Assert.Equal("4本", frm.ComboBox5.Text)
+            Assert.Equal(4, ColBase(1).Bolt.T_Num)
+
+            frm.ComboBox7.SelectedIndex = 1
+            Assert.Equal("2本", frm.ComboBox5.Text)
+            Assert.Equal(2, ColBase(1).Bolt.T_Num)
+
+            frm.ComboBox4.SelectedIndex = -1
+            frm.ComboBox4.SelectedIndex = 0
+            Assert.Equal({-1, -1, -1}, {frm.ComboBox1.SelectedIndex, frm.ComboBox2.SelectedIndex, frm.ComboBox3.SelectedIndex})
+            Assert.Equal("", frm.NumTextBox1.Text)
+            Assert.Equal(1, frm.Grd1.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnteringAnEmptyBox_DoesNotEndTheProgram()
+        SetSampleProject()
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            frm.NumTextBoxA1.Text = ""
+            Fire(frm.NumTextBoxA1, "OnEnter")
         End Using
     End Sub
 

@@ -4,6 +4,19 @@ Public Class EditTests
 
     Private ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "edit.pckd")
 
+    ''' <summary>True when entering La in the la box is refused with a message.</summary>
+    Private Function LaIsRefused(ByVal frm As frmMain, ByVal La As String) As Boolean
+        Fire(frm.NumTextBox1, "OnEnter")
+        frm.NumTextBox1.Text = La
+        Dim refused As Boolean = False
+        WhenShown(Of Form)(Sub(m)
+                               refused = True
+                               m.Close()
+                           End Sub)
+        Fire(frm.NumTextBox1, "OnValidated")
+        Return refused
+    End Function
+
     <Fact>
     Public Sub BoltSize_RaisesLaTo8d_AndAShorterLaIsRefused()
         SetSampleProject()
@@ -12,15 +25,7 @@ Public Class EditTests
             Assert.Equal(5, ColBase(1).Bolt.Index)
             Assert.Equal("192", frm.NumTextBox1.Text)
 
-            Fire(frm.NumTextBox1, "OnEnter")
-            frm.NumTextBox1.Text = "150"
-            Dim refused As Boolean = False
-            WhenShown(Of Form)(Sub(m)
-                                   refused = True
-                                   m.Close()
-                               End Sub)
-            Fire(frm.NumTextBox1, "OnValidated")
-            Assert.True(refused)
+            Assert.True(LaIsRefused(frm, "150"))
             Assert.Equal("192", frm.NumTextBox1.Text)
             Assert.Equal(192.0F, ColBase(1).Bolt.la)
         End Using
@@ -79,15 +84,7 @@ Public Class EditTests
             Assert.Equal("300", frm.NumTextBoxD.Text)
             Assert.Equal("4本", frm.ComboBox5.Text)
 
-            Fire(frm.NumTextBox1, "OnEnter")
-            frm.NumTextBox1.Text = "100"
-            Dim refused As Boolean = False
-            WhenShown(Of Form)(Sub(m)
-                                   refused = True
-                                   m.Close()
-                               End Sub)
-            Fire(frm.NumTextBox1, "OnValidated")
-            Assert.True(refused)
+            Assert.True(LaIsRefused(frm, "100"))
             Assert.Equal(160.0F, ColBase(1).Bolt.la)
         End Using
     End Sub

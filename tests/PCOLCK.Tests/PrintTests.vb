@@ -1,34 +1,40 @@
-Imports System.Drawing.Printing
 Imports PCOLCK
 
 Public Class PrintTests
 
     Private ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "print.pckd")
 
-    ''' <summary>The sample project with a second column base, P2.</summary>
-    Private Sub SetTwoColumnBases()
+    ''' <summary>
+    ''' Prints the sample project with a second column base, P2, as a user does: File >
+    ''' 印刷プレビュー, the preview draws its pages, 印刷, and Answer on the print dialog. Returns the
+    ''' PDF file that the print queue writes. A failure is thrown only once the preview has closed,
+    ''' so that it does not leave the preview open for the next test.
+    ''' </summary>
+    Private Function PrintFromPreview(ByVal Answer As Action(Of Form)) As String
         SetSampleProject()
         ReDim Preserve ColBase(2)
         ColBase(2) = ColBase(1).Clone()
         ColBase(2).Name = "P2" : ColBase(2).Index = 2
         ColBaseNum = 2
-    End Sub
-
-    <Fact>
-    Public Sub Print_WritesOnePagePerColumnBaseThroughThePrintQueue()
-        SetTwoColumnBases()
         Dim pdfFolder As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
         Directory.CreateDirectory(pdfFolder)
         Dim before As String() = Directory.GetFiles(pdfFolder)
         Using frm As frmMain = OpenFromRecentFiles(Path)
+            Dim failure As Runtime.ExceptionServices.ExceptionDispatchInfo = Nothing
             WhenShown(Of frmPreview)(Sub(p)
-                                         WhenShown(Of Form)(Sub(d) d.AcceptButton.PerformClick())
-                                         p.ToolStripButton1.PerformClick()
+                                         Try
+                                             p.Refresh()
+                                             p.PrintPreviewControl1.Refresh()
+                                             WhenShown(Of Form)(Answer)
+                                             p.ToolStripButton1.PerformClick()
+                                         Catch ex As Exception
+                                             failure = Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex)
+                                         End Try
                                          p.Close()
                                      End Sub)
             frm.menuPrint.PerformClick()
+            If failure IsNot Nothing Then failure.Throw()
         End Using
-        ' The queue writes the job as a PDF file; each page is one "/Type /Page" object.
         Dim pdf As String = Nothing
         For waited As Integer = 1 To 300
             pdf = Directory.GetFiles(pdfFolder).Except(before).FirstOrDefault()
@@ -37,8 +43,19 @@ Public Class PrintTests
         Next
         Assert.NotNull(pdf)
         Threading.Thread.Sleep(500)
-        Dim content As String = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(pdf))
-        Assert.Equal(2, System.Text.RegularExpressions.Regex.Matches(content, "/Type\s*/Page[^s]").Count)
+        Return pdf
+    End Function
+
+    ''' <summary>Each page of a PDF file is one "/Type /Page" object.</summary>
+    Private Function PageCount(ByVal Pdf As String) As Integer
+        Dim content As String = System.Text.Encoding.ASCII.GetString(File.ReadAllBytes(Pdf))
+        Return System.Text.RegularExpressions.Regex.Matches(content, "/Type\s*/Page[^s]").Count
+    End Function
+
+    <Fact>
+    Public Sub Print_WritesOnePagePerColumnBaseThroughThePrintQueue()
+        Dim pdf As String = PrintFromPreview(Sub(d) d.AcceptButton.PerformClick())
+        Assert.Equal(2, PageCount(pdf))
         ' The page numbers at the foot of each page are on the paper, both at the same place.
         Dim text As String = Process.Start(New ProcessStartInfo("pdftotext", "-bbox """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()
         Dim numbers = System.Text.RegularExpressions.Regex.Matches(text, "yMin=""([\d.]+)""[^>]*>\([12]/2\)<")
@@ -48,23 +65,15 @@ Public Class PrintTests
 
     <Fact>
     Public Sub PrintedRange_StopsAtToPage()
-        SetTwoColumnBases()
-        Using frm As frmMain = OpenFromRecentFiles(Path)
-            Dim pages As Integer = 0
-            WhenShown(Of frmPreview)(Sub(p)
-                                         With p.PrintDocument1
-                                             AddHandler .PrintPage, Sub() pages += 1
-                                             .PrinterSettings.PrintRange = PrintRange.SomePages
-                                             .PrinterSettings.FromPage = 1
-                                             .PrinterSettings.ToPage = 1
-                                             .PrintController = New PreviewPrintController()
-                                             .Print()
-                                         End With
-                                         p.Close()
-                                     End Sub)
-            frm.menuPrint.PerformClick()
-            Assert.Equal(1, pages)
-        End Using
+        ' The print dialog is answered with pages 1 to 1.
+        Dim pdf As String = PrintFromPreview(Sub(d)
+                                                 Dim range As Control.ControlCollection = d.Controls.OfType(Of GroupBox)().First(Function(b) b.Controls.OfType(Of RadioButton)().Any()).Controls
+                                                 range.OfType(Of RadioButton)().First(Function(r) r.Text = "Pa&ges").Checked = True
+                                                 Dim fromTo As TextBox() = range.OfType(Of TextBox)().ToArray()
+                                                 fromTo(0).Text = "1" : fromTo(1).Text = "1"
+                                                 d.AcceptButton.PerformClick()
+                                             End Sub)
+        Assert.Equal(1, PageCount(pdf))
     End Sub
 
 End Class

@@ -2406,9 +2406,9 @@ Module ModuleDraw
     ''' </summary>
     Public Function Sepa_Polygon(X1 As Single, Y1 As Single, X2 As Single, Y2 As Single, _
                           ByRef Mnx() As Single, ByRef Mny() As Single, ByVal Mn As Integer) As Integer
-        ' XS, XSX and XSY hold crossings at indices 1 and 2 only. A crossing exactly at a vertex
-        ' is found on both edges that meet there.
-        Dim XS(2) As Integer, XSX(2) As Single, XSY(2) As Single
+        ' XS, XSX and XSY have a slot for every edge, from index 1: a crossing exactly at a vertex
+        ' is found on both edges that meet there, so there can be more than two.
+        Dim XS(Mn) As Integer, XSX(Mn) As Single, XSY(Mn) As Single
         Dim NS As Integer = 0
         Dim XX1 As Single, XY1 As Single
         For N As Short = 1 To Mn

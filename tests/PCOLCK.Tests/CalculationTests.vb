@@ -61,4 +61,13 @@ Public Class CalculationTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CutThroughAVertex_LeavesThePolygonAsItWas()
+        ' The vertex (-50, 50) of this pentagon lies on the cut y = 50, which is found on both of
+        ' its edges and on the right side: three crossings.
+        Dim X As Single() = {0, 0, 100, 100, 0, -50}, Y As Single() = {0, 0, 0, 100, 100, 50}
+        Assert.Equal(5, Sepa_Polygon(-100, 50, 200, 50, X, Y, 5))
+        Assert.Equal(New Single() {0, 0, 100, 100, 0, -50}, X)
+    End Sub
+
 End Class

@@ -123,6 +123,8 @@ Partial Public Class frmMain
 			Call Make_MemListComboBox(ColType)
 			Call Make_BoltPatternComboBox(ChildType)
 			List_Index(ComboBox4, .ColIndex)
+			' KisoType_CheckedChanged stores the width it shows; a width that is stored is kept.
+			Dim wKisoB As Single = .KisoB
 			If .KisoType = 0 Then
 				KisoType_0.Checked = True
 			ElseIf .KisoType = 1 Then
@@ -130,6 +132,7 @@ Partial Public Class frmMain
 			ElseIf .KisoType = 2 Then
 				KisoType_2.Checked = True
 			End If
+			.KisoB = wKisoB
 			' For foundation type 0, the width control stays disabled and KisoB is not shown.
 			Kiso_LB.Enabled = Not KisoType_0.Checked
 			Kiso_B.Enabled = Not KisoType_0.Checked

@@ -57,9 +57,18 @@ Public Class EditTests
     End Sub
 
     <Fact>
-    Public Sub FoundationBeam_TakesTheBasePlateWidthPlus200()
+    Public Sub FoundationBeam_TakesTheBasePlateWidthPlus200_AndALoadedBaseKeepsItsWidth()
         SetSampleProject()
+        ReDim Preserve ColBase(2)
+        ColBase(2) = ColBase(1).Clone()
+        ColBase(2).Name = "P2" : ColBase(2).KisoType = 2 : ColBase(2).KisoB = 600
+        ColBaseNum = 2
         Using frm As frmMain = OpenFromRecentFiles(Path)
+            frm.ListBox1.SelectedIndex = 1
+            Assert.Equal("600", frm.Kiso_B.Text)
+            Assert.Equal(600.0F, ColBase(2).KisoB)
+
+            frm.ListBox1.SelectedIndex = 0
             frm.KisoType_1.Checked = True
             Assert.Equal(1, ColBase(1).KisoType)
             Assert.Equal("400", frm.Kiso_B.Text)

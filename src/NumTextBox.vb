@@ -33,7 +33,9 @@ Public Class NumTextBox
 
         MyBase.OnValidating(e)
 
-        If Not String.IsNullOrEmpty(Me.Text) Then
+        ' A disabled box (one that shows "-") is not checked: Mono validates every box when a form
+        ' closes, disabled ones too, where Windows validates only the active one.
+        If Me.Enabled AndAlso Not String.IsNullOrEmpty(Me.Text) Then
             ' Text can arrive without key presses, for example by pasting or through Value, so it
             ' is checked again here. Cancelling keeps focus in the box. Empty text is accepted.
             If Not IsNumeric(Me.Text) OrElse Me.Text.Length > Me.NumberOfDigit Then

@@ -27,8 +27,11 @@ Public Class ProjectTests
     <Fact>
     Public Sub Exit_OffersToSaveTheEditsAndRecordsTheFile()
         SetSampleProject()
+        ' Pattern 1 has one bolt across, so the X box is disabled and shows "-".
+        ColBase(1).Bolt.Pattern = 1
         DataPath = "/nowhere"
         Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.Equal("-", frm.NumTextBoxX.Text)
             frm.ComboBox6.SelectedIndex = 2
             WhenShown(Of Form)(Sub(confirm)
                                    WhenShown(Of Form)(Sub(save) save.AcceptButton.PerformClick())

@@ -27,7 +27,9 @@ Public Class frmNewProject
                 .DateD2 = TextBox8.Text
                 .DateD3 = TextBox9.Text
             End With
-            ' The file goes into the data folder with the .pckd extension.
+            ' The file goes into the data folder with the .pckd extension. The folder may not exist
+            ' yet (the default one on a first run), and the save prompts write there directly.
+            System.IO.Directory.CreateDirectory(DataPath)
             DataFile = System.IO.Path.Combine(DataPath, System.IO.Path.ChangeExtension(TextBox10.Text.Trim, ".pckd"))
 
             Me.Tag = "OK"

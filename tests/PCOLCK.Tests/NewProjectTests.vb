@@ -31,4 +31,30 @@ Public Class NewProjectTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub NewProject_IntoADataFolderThatDoesNotExistYet_IsSavedOnExit()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "PckData" & Guid.NewGuid().ToString("N"))
+        DataPath = folder
+        hisFileListNum = 0
+        IniFileIO("O")
+        Using frm As frmMain = StartMain()
+            WhenShown(Of frmNewProject)(Sub(f)
+                                            f.TextBox10.Text = "nb1"
+                                            f.Button1.PerformClick()
+                                        End Sub)
+            frm.menuNew.PerformClick()
+            AnswerInputBox("P1")
+            frm.Button1.PerformClick()
+            ' Should the save fail, Mono closes again and would ask again; with EditData cleared
+            ' it ends instead, and the file is missing.
+            WhenShown(Of Form)(Sub(save)
+                                   EditData = False
+                                   save.AcceptButton.PerformClick()
+                               End Sub)
+            frm.Close()
+            Assert.False(frm.Visible)
+        End Using
+        Assert.True(File.Exists(IO.Path.Combine(folder, "nb1.pckd")))
+    End Sub
+
 End Class

@@ -90,10 +90,11 @@ Public Class frmPreview
         Dim H As Integer
 
         g = e.Graphics
-        ' Mono's printer Graphics counts 1/72 inch where the page bounds are in 1/100 inch, so the
-        ' printed page (not the preview) is scaled to match. Mono keeps the Graphics, and its
-        ' transform, from one page to the next.
-        If Not sender.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then g.ResetTransform() : g.ScaleTransform(0.72F, 0.72F)
+        ' Mono's printer Graphics places text and images in 1/72 inch but lines and rectangles in
+        ' 1/100 inch, where the page bounds are in 1/100 inch. On the printed page (not the
+        ' preview) PageUnit Point puts all of them in 1/72 inch, and the scale brings them to
+        ' 1/100 inch. Mono keeps the Graphics, and its transform, from one page to the next.
+        If Not sender.PrintController.IsPreview AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then g.ResetTransform() : g.PageUnit = GraphicsUnit.Point : g.ScaleTransform(0.72F, 0.72F)
 
         Dim M As String
 

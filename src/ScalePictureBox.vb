@@ -135,8 +135,8 @@ Public Class ScalePictureBox
         ScaleX2 = cx + wid
         ScaleY1 = cy - hgt
         ScaleY2 = cy + hgt
-        ScaleLeft = X1
-        ScaleTop = Y1
+        ScaleLeft = ScaleX1
+        ScaleTop = ScaleY1
         ScaleWidth = 2 * wid
         ScaleHeight = 2 * hgt
 
@@ -282,9 +282,9 @@ Public Class ScalePictureBox
             ElseIf Value = Fill_Style.VbDownwardDiagonal Then
                 Pattern = HatchStyle.ForwardDiagonal
             ElseIf Value = Fill_Style.VbCross Then
-                Pattern = HatchStyle.DiagonalCross
-            ElseIf Value = Fill_Style.VbDiagonalCross Then
                 Pattern = HatchStyle.Cross
+            ElseIf Value = Fill_Style.VbDiagonalCross Then
+                Pattern = HatchStyle.DiagonalCross
             End If
             myHatchBrush = New HatchBrush(Pattern, myPen.Color, ForeColor)
 
@@ -477,6 +477,7 @@ Public Class ScalePictureBox
                 Py(4) = Y1 - vx
                 Polygon(Px, Py, 4)
                 Dim CorSv As Color = myPen.Color
+                Dim WidthSv As Single = myPen.Width
                 ' With Sw1 or Sw2 False, that end edge is redrawn in the fill color, width 2.
                 myPen.Color = myBrush.Color
 
@@ -487,7 +488,7 @@ Public Class ScalePictureBox
                 If Sw2 = False Then
                     Line(Px(2), Py(2), Px(3), Py(3))
                 End If
-                myPen.Width = 1
+                myPen.Width = WidthSv
                 myPen.Color = CorSv
 
             End If
@@ -520,7 +521,7 @@ Public Class ScalePictureBox
             S1 = Thta2
             S2 = Thta1
         End If
-        Circle(Cx, Cy, Cr, , S1, S2)
+        Circle(Cx, Cy, Cr, , S1 * 180 / Math.PI, S2 * 180 / Math.PI)
     End Sub
     '中心点からの円弧
     Public Sub Draw_Arc2(ByVal Cx As Single, ByVal Cy As Single, ByVal XX1 As Single, ByVal YY1 As Single, ByVal XX2 As Single, ByVal YY2 As Single)
@@ -540,7 +541,7 @@ Public Class ScalePictureBox
 
         Thta1 = Z_SetRadThta(Dx1, Dy1)
         Thta2 = Z_SetRadThta(Dx2, Dy2)
-        Me.Circle(Cx, Cy, ReadSv, , Thta1, Thta2)
+        Me.Circle(Cx, Cy, ReadSv, , Thta1 * 180 / Math.PI, Thta2 * 180 / Math.PI)
 
     End Sub
 
@@ -807,16 +808,6 @@ Public Class ScalePictureBox
         If R > 0 Then
             R = ToPixcel(R)
             Dim tuby As Single = 2 * R
-            g.DrawLine(myPen, PX_sml + R, PY_sml, PX_big - R, PY_sml)
-            g.DrawLine(myPen, PX_sml + R, PY_big, PX_big - R, PY_big)
-            g.DrawLine(myPen, PX_sml, PY_sml + R, PX_sml, PY_big - R)
-            g.DrawLine(myPen, PX_big, PY_sml + R, PX_big, PY_big - R)
-
-            g.DrawArc(myPen, PX_sml, PY_sml, tuby, tuby, 180, 90)
-            g.DrawArc(myPen, PX_big - tuby, PY_sml, tuby, tuby, 270, 90)
-            g.DrawArc(myPen, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
-            g.DrawArc(myPen, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
-
             ' In every shape the fill comes before the outline so the border stays on top. A solid
             ' fill is skipped when the fill alpha is 0.
             If FillStyleValue = Fill_Style.vbFSSolid Then
@@ -838,6 +829,16 @@ Public Class ScalePictureBox
                 g.FillPie(myHatchBrush, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
                 g.FillPie(myHatchBrush, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
             End If
+
+            g.DrawLine(myPen, PX_sml + R, PY_sml, PX_big - R, PY_sml)
+            g.DrawLine(myPen, PX_sml + R, PY_big, PX_big - R, PY_big)
+            g.DrawLine(myPen, PX_sml, PY_sml + R, PX_sml, PY_big - R)
+            g.DrawLine(myPen, PX_big, PY_sml + R, PX_big, PY_big - R)
+
+            g.DrawArc(myPen, PX_sml, PY_sml, tuby, tuby, 180, 90)
+            g.DrawArc(myPen, PX_big - tuby, PY_sml, tuby, tuby, 270, 90)
+            g.DrawArc(myPen, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
+            g.DrawArc(myPen, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
         Else
 
             If FillStyleValue = Fill_Style.vbFSSolid Then
@@ -895,19 +896,8 @@ Public Class ScalePictureBox
             PY_big = PY2
         End If
         If R > 0 Then
-            R = ToScale(R)
+            R = ToPixcel(R)
             Dim tuby As Single = 2 * R
-
-            g.DrawLine(myPen, PX_sml + R, PY_sml, PX_big - R, PY_sml)
-            g.DrawLine(myPen, PX_sml + R, PY_big, PX_big - R, PY_big)
-            g.DrawLine(myPen, PX_sml, PY_sml + R, PX_sml, PY_big - R)
-            g.DrawLine(myPen, PX_big, PY_sml + R, PX_big, PY_big - R)
-
-            g.DrawArc(myPen, PX_sml, PY_sml, tuby, tuby, 180, 90)
-            g.DrawArc(myPen, PX_big - tuby, PY_sml, tuby, tuby, 270, 90)
-            g.DrawArc(myPen, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
-            g.DrawArc(myPen, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
-
             If FillStyleValue = Fill_Style.vbFSSolid Then
                 If myBrush.Color.A > 0 Then
                     g.FillRectangle(myBrush, PX_sml, PY_sml + R, R, PY_big - PY_sml - 2 * R)
@@ -927,15 +917,25 @@ Public Class ScalePictureBox
                 g.FillPie(myHatchBrush, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
                 g.FillPie(myHatchBrush, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
             End If
+
+            g.DrawLine(myPen, PX_sml + R, PY_sml, PX_big - R, PY_sml)
+            g.DrawLine(myPen, PX_sml + R, PY_big, PX_big - R, PY_big)
+            g.DrawLine(myPen, PX_sml, PY_sml + R, PX_sml, PY_big - R)
+            g.DrawLine(myPen, PX_big, PY_sml + R, PX_big, PY_big - R)
+
+            g.DrawArc(myPen, PX_sml, PY_sml, tuby, tuby, 180, 90)
+            g.DrawArc(myPen, PX_big - tuby, PY_sml, tuby, tuby, 270, 90)
+            g.DrawArc(myPen, PX_big - tuby, PY_big - tuby, tuby, tuby, 0, 90)
+            g.DrawArc(myPen, PX_sml, PY_big - tuby, tuby, tuby, 90, 90)
         Else
             If FillStyleValue = Fill_Style.vbFSSolid Then
                 If myBrush.Color.A > 0 Then
-                    g.FillRectangle(myBrush, PX_sml, PY_sml, W, H)
+                    g.FillRectangle(myBrush, PX_sml, PY_sml, PX_big - PX_sml, PY_big - PY_sml)
                 End If
             ElseIf FillStyleValue <> Fill_Style.vbFSTransparent Then
-                g.FillRectangle(myHatchBrush, PX_sml, PY_sml, W, H)
+                g.FillRectangle(myHatchBrush, PX_sml, PY_sml, PX_big - PX_sml, PY_big - PY_sml)
             End If
-            g.DrawRectangle(myPen, PX_sml, PY_sml, W, H)
+            g.DrawRectangle(myPen, PX_sml, PY_sml, PX_big - PX_sml, PY_big - PY_sml)
         End If
 
         If pen2 Then
@@ -972,6 +972,9 @@ Public Class ScalePictureBox
         If IsNothing(BF) Then
             g.DrawLine(myPen, PX1, PY1, PX2, PY2)
         Else
+            ' GDI+ draws nothing for a negative width or height, so the corners are sorted.
+            If PX1 > PX2 Then Swap(PX1, PX2)
+            If PY1 > PY2 Then Swap(PY1, PY2)
             If FillStyleValue = Fill_Style.vbFSSolid Then
                 If myBrush.Color.A > 0 Then
                     g.FillRectangle(myBrush, PX1, PY1, PX2 - PX1, PY2 - PY1)
@@ -1071,10 +1074,11 @@ Public Class ScalePictureBox
     Public Sub SunpouLine(ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, Optional ByVal C As Object = Nothing, _
                           Optional ByVal vAlign As Short = 1)
         Dim pen2 As Boolean
-        Dim CorSv As Color
+        Dim CorSv As Color, FontCorSv As Color
         If Not IsNothing(C) Then
             pen2 = True
             CorSv = myPen.Color
+            FontCorSv = myFontBrush.Color
             myPen.Color = DirectCast(C, System.Drawing.Color)
             myFontBrush.Color = DirectCast(C, System.Drawing.Color)
         End If
@@ -1097,7 +1101,7 @@ Public Class ScalePictureBox
         Me.Print(D.ToString(), X1, Y1, X2, Y2, 2, vAlign)
         If pen2 Then
             myPen.Color = CorSv
-            myFontBrush.Color = CorSv
+            myFontBrush.Color = FontCorSv
 
         End If
 
@@ -1108,10 +1112,11 @@ Public Class ScalePictureBox
 
     Public Sub SunpouLineOnly(ByVal X1 As Single, ByVal Y1 As Single, ByVal X2 As Single, ByVal Y2 As Single, Optional ByVal C As Object = Nothing)
         Dim pen2 As Boolean
-        Dim CorSv As Color
+        Dim CorSv As Color, FontCorSv As Color
         If Not IsNothing(C) Then
             pen2 = True
             CorSv = myPen.Color
+            FontCorSv = myFontBrush.Color
             myPen.Color = DirectCast(C, System.Drawing.Color)
             myFontBrush.Color = DirectCast(C, System.Drawing.Color)
         End If
@@ -1129,7 +1134,7 @@ Public Class ScalePictureBox
 
         If pen2 Then
             myPen.Color = CorSv
-            myFontBrush.Color = CorSv
+            myFontBrush.Color = FontCorSv
 
         End If
 
@@ -1149,8 +1154,8 @@ Public Class ScalePictureBox
         ' when the X and Y scales differ.
         Dim pR As Single = ToPixcel(R, 1)
         Dim pR2 As Single = Aspect * pR
-        PX = PX - pR2
-        PY = PY - pR
+        PX = PX - pR
+        PY = PY - pR2
         pR = 2 * pR
         pR2 = 2 * pR2
         Dim pen2 As Boolean
@@ -1399,7 +1404,7 @@ Public Class ScalePictureBox
             TextHeight = g.MeasureString(Moji, myFont).Height
 
         Else
-            TextHeight = ToScale(g.MeasureString(Moji, myFont).Height)
+            TextHeight = ToScale(g.MeasureString(Moji, myFont).Height, 2)
         End If
 
     End Function
@@ -1423,11 +1428,11 @@ Public Class ScalePictureBox
         If Width2 > 0 And Height2 > 0 Then
             XYtoPixcel(X2, Y2, SPX, SPY)
             SWidth = ToPixcel(Width2, 1)
-            SHeight = ToPixcel(Height2, 1)
+            SHeight = ToPixcel(Height2, 2)
             Dim SRect As New RectangleF(SPX, SPY, SWidth, SHeight)
             XYtoPixcel(X1, Y1, DPX, DPY)
             DWidth = ToPixcel(Width1, 1)
-            DHeight = ToPixcel(Height1, 1)
+            DHeight = ToPixcel(Height1, 2)
             Dim DRect As New RectangleF(DPX, DPY, DWidth, DHeight)
             ' NearestNeighbor keeps enlarged pixels sharp instead of blending them.
             g.InterpolationMode = InterpolationMode.NearestNeighbor
@@ -1435,7 +1440,7 @@ Public Class ScalePictureBox
         Else
             XYtoPixcel(X1, Y1, DPX, DPY)
             DWidth = ToPixcel(Width1, 1)
-            DHeight = ToPixcel(Height1, 1)
+            DHeight = ToPixcel(Height1, 2)
             Dim DRect As New RectangleF(DPX, DPY, DWidth, DHeight)
             g.InterpolationMode = InterpolationMode.NearestNeighbor
             g.DrawImage(Img, DRect)
@@ -1448,26 +1453,26 @@ Public Class ScalePictureBox
 #Region "マウス"
     'マウス（座標取得のみ）
     Protected Overrides Sub OnMouseDown(ByVal e As System.Windows.Forms.MouseEventArgs)
-        ' The base call raises the MouseDown event before X and Y are recalculated, so handlers of
-        ' that event read the position from the previous mouse event.
-        MyBase.OnMouseDown(e)
+        ' X and Y are recalculated before the base call raises the MouseDown event, so handlers of
+        ' that event read the position of this mouse event.
         Dim tx As Single = e.X   'Mouse座標（ピクチャボックス）
         Dim ty As Single = e.Y
         ' X and Y always hold the last mouse position in logical coordinates.
         XYtoScale(tx, ty, X, Y)
+        MyBase.OnMouseDown(e)
     End Sub
 
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
-        MyBase.OnMouseMove(e)
         Dim tx As Single = e.X   'Mouse座標（ピクチャボックス）
         Dim ty As Single = e.Y
         XYtoScale(tx, ty, X, Y)
+        MyBase.OnMouseMove(e)
     End Sub
     Protected Overrides Sub OnMouseUp(ByVal e As System.Windows.Forms.MouseEventArgs)
-        MyBase.OnMouseUp(e)
         Dim tx As Single = e.X   'Mouse座標（ピクチャボックス）
         Dim ty As Single = e.Y
         XYtoScale(tx, ty, X, Y)
+        MyBase.OnMouseUp(e)
     End Sub
 #End Region
 
@@ -1479,6 +1484,7 @@ Public Class ScalePictureBox
         End Get
         Set(ByVal Value As Boolean)
             AutoRedrawSw = Value
+            g.Dispose()
             If Value Then
                 ' The bitmap is sized when AutoRedraw is set; later resizes of the control don't
                 ' resize it.

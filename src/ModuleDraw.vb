@@ -452,7 +452,7 @@ Module ModuleDraw
                                         K2 = K2 + 1
                                         Xb3(K2) = Yb(Iy) - Cr : Yb3(K2) = SepaMax + .la
                                     End If
-                                    If XMiddle2 < .la Then
+                                    If XMiddle2 < Cr Then
                                         K2 = K2 + 1
                                         Xb3(K2) = Yb(Iy) + XMiddle2 : Yb3(K2) = SepaMax + .la
                                         K2 = K2 + 1
@@ -1132,9 +1132,9 @@ Module ModuleDraw
                     Else
                         '扇型 
                         NB = 2
-                        ' Both cuts cross: the sector between them, plus one triangle against each
-                        ' cut.
-                        Ba(NB) = For_J * Math.PI * Cr * Cr * (Ang4 - Ang5) / 360
+                        ' Both cuts cross: the sector between them above the bolt and its mirror
+                        ' below, plus one triangle against each cut.
+                        Ba(NB) = 2 * For_J * Math.PI * Cr * Cr * (Ang4 - Ang5) / 360
                         Call FanCenter(SX1, SY1, Cr, Ang5, Ang4, BX2(NB), BY2(NB))
 
                         If DrawSw = True Then
@@ -1495,26 +1495,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If
@@ -1608,26 +1612,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If
@@ -1691,26 +1699,30 @@ Module ModuleDraw
                             NB = NB + 1
                             Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                             Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                            Pict.ForeColor = Color.Blue
-                            Pict.Polygon(FanX, FanY, FanN)
-                            If For_J = 2 Then
-                                For N As Integer = 1 To FanN
-                                    FanY(N) = -FanY(N)
-                                Next
+                            If DrawSw = True Then
+                                Pict.ForeColor = Color.Blue
                                 Pict.Polygon(FanX, FanY, FanN)
+                                If For_J = 2 Then
+                                    For N As Integer = 1 To FanN
+                                        FanY(N) = -FanY(N)
+                                    Next
+                                    Pict.Polygon(FanX, FanY, FanN)
+                                End If
                             End If
                         End If
                         If FanN2 > 0 Then
                             NB = NB + 1
                             Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                             Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                            Pict.ForeColor = Color.Blue
-                            Pict.Polygon(FanX2, FanY2, FanN2)
-                            If For_J = 2 Then
-                                For N As Integer = 1 To FanN2
-                                    FanY2(N) = -FanY2(N)
-                                Next
+                            If DrawSw = True Then
+                                Pict.ForeColor = Color.Blue
                                 Pict.Polygon(FanX2, FanY2, FanN2)
+                                If For_J = 2 Then
+                                    For N As Integer = 1 To FanN2
+                                        FanY2(N) = -FanY2(N)
+                                    Next
+                                    Pict.Polygon(FanX2, FanY2, FanN2)
+                                End If
                             End If
                         End If
                     End If
@@ -1860,26 +1872,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If
@@ -1924,26 +1940,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If
@@ -2024,26 +2044,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If
@@ -2086,7 +2110,7 @@ Module ModuleDraw
                         If Sepa_Fan(ColS1, KisoS1, ColS2, KisoS2, SX1, SY1, Cr, Ang5, Ang4, T11, T12, T21, T22, _
                                     FanX, FanY, FanN, FanX2, FanY2, FanN2) = 0 Then
                             NB = NB + 1
-                            Ba(NB) = For_J * Math.PI * Cr * Cr * (Ang4 - Ang5) / 360
+                            Ba(NB) = 2 * For_J * Math.PI * Cr * Cr * (Ang4 - Ang5) / 360
                             Call FanCenter(SX1, SY1, Cr, Ang5, Ang4, BX2(NB), BY2(NB))
 
                             If DrawSw = True Then
@@ -2141,26 +2165,30 @@ Module ModuleDraw
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX, FanY, FanN)
                                 Call MnCenter(FanX, FanY, FanN, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX, FanY, FanN)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN
-                                        FanY(N) = -FanY(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX, FanY, FanN)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN
+                                            FanY(N) = -FanY(N)
+                                        Next
+                                        Pict.Polygon(FanX, FanY, FanN)
+                                    End If
                                 End If
                             End If
                             If FanN2 > 0 Then
                                 NB = NB + 1
                                 Ba(NB) = 2 * MensekiKeisan(FanX2, FanY2, FanN2)
                                 Call MnCenter(FanX2, FanY2, FanN2, BX2(NB), BY2(NB))
-                                Pict.ForeColor = Color.Blue
-                                Pict.Polygon(FanX2, FanY2, FanN2)
-                                If For_J = 2 Then
-                                    For N As Integer = 1 To FanN2
-                                        FanY2(N) = -FanY2(N)
-                                    Next
+                                If DrawSw = True Then
+                                    Pict.ForeColor = Color.Blue
                                     Pict.Polygon(FanX2, FanY2, FanN2)
+                                    If For_J = 2 Then
+                                        For N As Integer = 1 To FanN2
+                                            FanY2(N) = -FanY2(N)
+                                        Next
+                                        Pict.Polygon(FanX2, FanY2, FanN2)
+                                    End If
                                 End If
                             End If
                         End If

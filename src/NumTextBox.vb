@@ -22,8 +22,9 @@ Public Class NumTextBox
 
         MyBase.OnKeyPress(e)
 
-        ' Backspace passes even at the digit limit so a full entry can still be shortened.
-        If (e.KeyChar > "9"c Or e.KeyChar < "0"c) Or Me.Text.Length >= Me.NumberOfDigit Then
+        ' Selected text, which the typed digit replaces, does not count toward the digit limit.
+        ' Backspace passes even at the limit so a full entry can still be shortened.
+        If (e.KeyChar > "9"c Or e.KeyChar < "0"c) Or Me.Text.Length - Me.SelectionLength >= Me.NumberOfDigit Then
             If e.KeyChar <> ControlChars.Back Then
                 e.Handled = True
             End If

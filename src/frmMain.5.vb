@@ -148,6 +148,10 @@ Partial Public Class frmMain
                     Else
                         Lb34.Text = "-"
                         Lb35.Text = "-"
+                        Lb36.Text = "-"
+                        Lb37.Text = "-"
+                        Lb38.Text = "-"
+                        Grd1.Rows.Count = 1
                     End If
                     If Lb38.Text = "NG" Then
                         LbColor = Color.Yellow

@@ -585,15 +585,15 @@ Public Class frmPreview
     ''' </summary>
     Public Sub PrintText(ByVal M As String, ByVal L As Integer, ByVal T As Integer, Optional ByVal WakuSw As Boolean = False)
 
-        Dim Fnt As New Font(FntName, FntSize, FontStyle.Regular)
-
-        g.DrawString(M, Fnt, Brushes.Black, L, T)
+        Using Fnt As New Font(FntName, FntSize, FontStyle.Regular)
+            g.DrawString(M, Fnt, Brushes.Black, L, T)
+        End Using
 
         If WakuSw = True Then
             Dim WakuSize As Integer = 1
-            Dim WakuPen As New Pen(Color.Black, 1)
-
-            g.DrawRectangle(WakuPen, L - WakuSize, T - WakuSize, TextWidth(M) + 2 * WakuSize, TextHeight(M) + 2 * WakuSize)
+            Using WakuPen As New Pen(Color.Black, 1)
+                g.DrawRectangle(WakuPen, L - WakuSize, T - WakuSize, TextWidth(M) + 2 * WakuSize, TextHeight(M) + 2 * WakuSize)
+            End Using
         End If
 
     End Sub
@@ -603,17 +603,17 @@ Public Class frmPreview
     ''' </summary>
     Public Sub PrintTextR(ByVal M As String, ByVal L As Integer, ByVal T As Integer, Optional ByVal WakuSw As Boolean = False)
 
-        Dim Fnt As New Font(FntName, FntSize, FontStyle.Regular)
-
         L -= TextWidth(M)
 
-        g.DrawString(M, Fnt, Brushes.Black, L, T)
+        Using Fnt As New Font(FntName, FntSize, FontStyle.Regular)
+            g.DrawString(M, Fnt, Brushes.Black, L, T)
+        End Using
 
         If WakuSw = True Then
             Dim WakuSize As Integer = 1
-            Dim WakuPen As New Pen(Color.Black, 1)
-
-            g.DrawRectangle(WakuPen, L - WakuSize, T - WakuSize, TextWidth(M) + 2 * WakuSize, TextHeight(M) + 2 * WakuSize)
+            Using WakuPen As New Pen(Color.Black, 1)
+                g.DrawRectangle(WakuPen, L - WakuSize, T - WakuSize, TextWidth(M) + 2 * WakuSize, TextHeight(M) + 2 * WakuSize)
+            End Using
         End If
 
     End Sub
@@ -621,8 +621,9 @@ Public Class frmPreview
     'テキストの横幅
     Public Function TextWidth(ByVal M As String) As Single
         ' Measures with g, so it is valid only inside PrintPage after g is set.
-        Dim Fnt As New Font(FntName, FntSize, FontStyle.Regular)
-        TextWidth = g.MeasureString(M, Fnt).Width
+        Using Fnt As New Font(FntName, FntSize, FontStyle.Regular)
+            TextWidth = g.MeasureString(M, Fnt).Width
+        End Using
     End Function
 
 #End Region
@@ -634,8 +635,9 @@ Public Class frmPreview
     'テキストの縦幅
     Public Function TextHeight(ByVal M As String) As Single
 
-        Dim Fnt As New Font(FntName, FntSize, FontStyle.Regular)
-        TextHeight = g.MeasureString(M, Fnt).Height
+        Using Fnt As New Font(FntName, FntSize, FontStyle.Regular)
+            TextHeight = g.MeasureString(M, Fnt).Height
+        End Using
     End Function
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged

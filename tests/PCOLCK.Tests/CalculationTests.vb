@@ -62,6 +62,37 @@ Public Class CalculationTests
     End Sub
 
     <Fact>
+    Public Sub ConeCutOnBothSides_CountsAllOfItBetweenTheCuts()
+        ' Two bolts across, too far apart for their cones (radius 177.75) to meet. The first row is
+        ' cut by the edge at 100 and by the half pitch at 35, the second by the half pitch only.
+        SetSampleProject()
+        With ColBase(1).Bolt
+            .X = 400 : .a(1) = 100 : .T_Num = 4
+        End With
+        Dim Cr As Double = 177.75
+        Dim Segment As Func(Of Double, Double) = Function(d) Cr * Cr * Math.Acos(d / Cr) - d * Math.Sqrt(Cr * Cr - d * d)
+        Dim Circle As Double = Math.PI * Cr * Cr
+        Dim Expected As Double = 2 * (Circle - Segment(100) - Segment(35)) + 2 * (Circle - Segment(35))
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.Equal(1.0, ColBase(1).Result.C_AcTolal / Expected, 3)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NoConeArea_LeavesNoCapacityOrVerdictBehind()
+        ' The bolts stand 400 apart, on the faces of the beam of the default width 400.
+        SetSampleProject()
+        ColBase(1).Bolt.X = 400
+        Using frm As frmMain = OpenFromRecentFiles(Path)
+            Assert.Equal("NG", frm.Lb38.Text)
+            frm.KisoType_1.Checked = True
+            Assert.Equal("-", frm.Lb35.Text)
+            Assert.Equal({"-", "-", "-"}, {frm.Lb36.Text, frm.Lb37.Text, frm.Lb38.Text})
+            Assert.Equal(1, frm.Grd1.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CutThroughAVertex_LeavesThePolygonAsItWas()
         ' The vertex (-50, 50) of this pentagon lies on the cut y = 50, which is found on both of
         ' its edges and on the right side: three crossings.

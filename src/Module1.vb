@@ -84,7 +84,7 @@ Module Module1
         Dim C_F As Single
         Dim C_AcN As Integer
         Dim C_Ac() As Double
-        Dim C_AcTolal As Double
+        Dim C_AcTotal As Double
         Dim C_AeFu As Double
         Dim C_Yoyu As Double
         Dim C_OK As Boolean
@@ -98,7 +98,7 @@ Module Module1
             A_D = 0 : A_Le1 = 0 : A_Yoyu = 0 : A_OK = False
             ' C_Ac is reallocated without Preserve, so earlier values are discarded; it holds 101
             ' elements, 0 to 100.
-            C_s = 0 : C_Ae = 0 : C_F = 0 : C_AcN = 0 : ReDim C_Ac(0 To 100) : C_AcTolal = 0 : C_AeFu = 0 : C_Yoyu = 0 : C_OK = False
+            C_s = 0 : C_Ae = 0 : C_F = 0 : C_AcN = 0 : ReDim C_Ac(0 To 100) : C_AcTotal = 0 : C_AeFu = 0 : C_Yoyu = 0 : C_OK = False
             S_lad = 0 : S_laMax = 0 : S_Kiseihin = False
         End Sub
         Function Clone() As Result_Type
@@ -202,7 +202,7 @@ Module Module1
         Dim Ae As Single   'ねじ断面積
         Dim s As Single     'ボルト間隔
         Dim la() As Single   '片側定着長さ
-        Sub Initilaize()
+        Sub Initialize()
             ReDim la(0 To 2)
         End Sub
         Function Clone() As BoltList_type

@@ -1,6 +1,6 @@
 Public Class dlgBoltList
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub dlgBoltList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         With Grd1
             ' Row 0 holds the headers, so data rows run 1 to BoltListNum, matching BoltList's
             ' 1-based indexes.

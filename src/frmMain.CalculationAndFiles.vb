@@ -165,7 +165,7 @@ Partial Public Class frmMain
                     For i = 1 To AcCnt
                         R1.C_Ac(i) = AcBuf(i)
                     Next
-                    R1.C_AcTolal = AcTotal
+                    R1.C_AcTotal = AcTotal
 
                 End If
                 Lb31.BackColor = LbColor

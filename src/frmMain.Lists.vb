@@ -102,7 +102,7 @@ Partial Public Class frmMain
     Private Sub Set_BoltList()
 
         ' Each row is name, d, Ae, s, la(1), la(2).
-        Dim MemListName() As String = _
+        Dim BoltListName() As String = _
             {"M12, 12, 84.3, 22, 96, 0", _
              "M16, 16, 157, 33, 128, 128", _
              "M20, 20, 245, 35.5, 160, 160", _
@@ -111,15 +111,15 @@ Partial Public Class frmMain
              "M27, 27, 459, 42.5, 216, 216"}
         Dim i As Integer
         '
-        BoltListNum = MemListName.Length
+        BoltListNum = BoltListName.Length
         ' ReDim to Count gives indices 0..Count. Entries are stored from 1, so element 0 is unused
         ' and Index equals the table position.
         ReDim BoltList(BoltListNum)
         '
         For i = 0 To BoltListNum - 1
-            Dim Dim_Val() As String = MemListName(i).Split(","c)
+            Dim Dim_Val() As String = BoltListName(i).Split(","c)
             With BoltList(i + 1)
-                .Initilaize()
+                .Initialize()
                 .Index = i + 1
                 .Name = Dim_Val(0)
                 ' The fields keep the space after each comma. Single.Parse's default number style
@@ -136,17 +136,17 @@ Partial Public Class frmMain
     '============================================================================================
     Private Sub Set_BoltKyoudoList()
         ' Each row is grade name, F, Fu. Entries are stored from index 1.
-        Dim MemListName() As String = _
+        Dim BoltKyoudoListName() As String = _
             {"SNR400B,235,400", _
              "SNR490B,325,490"}
         Dim i As Integer
 
         '
-        BoltKyoudoListNum = MemListName.Length
+        BoltKyoudoListNum = BoltKyoudoListName.Length
         ReDim BoltKyoudoList(BoltKyoudoListNum)
         '
         For i = 0 To BoltKyoudoListNum - 1
-            Dim Dim_Val() As String = MemListName(i).Split(","c)
+            Dim Dim_Val() As String = BoltKyoudoListName(i).Split(","c)
             '
             With BoltKyoudoList(i + 1)
                 .Index = i + 1
@@ -401,8 +401,8 @@ L_EXIT:
     Private Sub Form_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' The command line is handled once, on the first paint. Only an existing file whose
         ' extension is .pckd in any case is opened; arg(0) is the program path.
-        If FirstSetpProcess Then
-            FirstSetpProcess = False
+        If FirstStepProcess Then
+            FirstStepProcess = False
             '
             Dim arg As String() = System.Environment.GetCommandLineArgs()
             If arg.Length > 1 Then

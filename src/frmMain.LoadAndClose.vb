@@ -148,9 +148,9 @@ Partial Public Class frmMain
         '----- コマンドライン処理
 
         If System.Environment.GetCommandLineArgs.Length > 1 Then
-            FirstSetpProcess = True             ' コマンドライン処理対象
+            FirstStepProcess = True             ' コマンドライン処理対象
         Else
-            FirstSetpProcess = False
+            FirstStepProcess = False
         End If
 
     End Sub

@@ -61,7 +61,7 @@ Partial Public Class frmMain
     Friend WithEvents Label5 As System.Windows.Forms.Label
 
     '//初期処理実行済みフラグ
-    Private FirstSetpProcess As Boolean
+    Private FirstStepProcess As Boolean
 
     'リフレッシュ実行フラグ
     Private RefreshFlg As Boolean

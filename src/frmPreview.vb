@@ -511,7 +511,7 @@ Public Class frmPreview
                     TU += TextHeight(M)
                 Next i
 
-                M = .C_AcTolal.ToString("#,##0.0")
+                M = .C_AcTotal.ToString("#,##0.0")
                 PrintTextR(M, L3, TU)
                 TU += TextHeight(M)
 

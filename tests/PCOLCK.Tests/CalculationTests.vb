@@ -74,7 +74,7 @@ Public Class CalculationTests
         Dim Circle As Double = Math.PI * Cr * Cr
         Dim Expected As Double = 2 * (Circle - Segment(100) - Segment(35)) + 2 * (Circle - Segment(35))
         Using frm As frmMain = OpenFromRecentFiles(Path)
-            Assert.Equal(1.0, ColBase(1).Result.C_AcTolal / Expected, 3)
+            Assert.Equal(1.0, ColBase(1).Result.C_AcTotal / Expected, 3)
         End Using
     End Sub
 

@@ -37,11 +37,11 @@ Module ModQuickSort
                 Do
                     '配列の前からキーより大きい要素を捜す
                     Do While SortData(I) < AT
-                        I += CType(1, Short)
+                        I += 1
                     Loop
                     '配列の後からキーより小さい要素を捜す
                     Do While AT < SortData(J)
-                        J -= CType(1, Short)
+                        J -= 1
                     Loop
                     '並べる必要があれば値を入れ換える
                     If I < J Then
@@ -51,14 +51,14 @@ Module ModQuickSort
                         Exit Do
                     End If
 
-                    I += CType(1, Short)
-                    J -= CType(1, Short)
+                    I += 1
+                    J -= 1
                 Loop
 
                 '新たな範囲の設定
                 If I = J Then
-                    I += CType(1, Short)
-                    J -= CType(1, Short)
+                    I += 1
+                    J -= 1
                 End If
 
                 ' The larger part is pushed and the smaller part is sorted next. The stack then

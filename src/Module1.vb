@@ -185,9 +185,7 @@ Module Module1
         Dim R As Single
         Dim Name As String              'ﾌｧｲﾙ名
         Function Clone() As MemList_type
-            Dim MM As Object = Me.MemberwiseClone()
-            If MM Is Nothing Then Return Nothing
-            Return (CType(MM, MemList_type))
+            Return (CType(Me.MemberwiseClone(), MemList_type))
         End Function
         Public Overrides Function ToString() As String
             Return (Name)
@@ -206,8 +204,7 @@ Module Module1
             ReDim la(0 To 2)
         End Sub
         Function Clone() As BoltList_type
-            Dim Bolt As Object = Me.MemberwiseClone()                 ' 浅いコピーを作成する。
-            Dim bolts As BoltList_type = CType(Bolt, BoltList_type)
+            Dim bolts As BoltList_type = CType(Me.MemberwiseClone(), BoltList_type)   ' 浅いコピーを作成する。
             If la IsNot Nothing Then bolts.la = CType(la.Clone(), Single())   ' 参照型複製
             Return bolts
         End Function
@@ -254,9 +251,7 @@ Module Module1
         Dim Dat2 As Integer
         Dim col_baseDataV1 As ColbaseDataType_V1
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-        Dat1 = 1.0
-        ' Only 2.0 is kept, so saves are always stamped version 2; on load the value read at byte
-        ' 11 replaces it.
+        ' Saves are always stamped version 2; on load the value read at byte 11 replaces it.
         Dat1 = 2.0
         Dat2 = 0
         If IO = "I" Then

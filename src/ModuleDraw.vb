@@ -2597,8 +2597,7 @@ Module ModuleDraw
             L = IIf(i < N, i + 1, 1)    'I = Nのとき、L = 1, I < Nのとき、L = i + 1
             S = X(L) - X(i)         '辺長
             Ss = Math.Abs(Y(L) + Y(i))  '対辺長の和
-            Dim SA2 = S * Ss / 2
-            Sa = Sa + SA2
+            Sa = Sa + S * Ss / 2
         Next i
         Return Math.Abs(Sa)         '面積を求める
     End Function
@@ -2908,6 +2907,6 @@ Module ModuleDraw
     ''' </summary>
     Public Sub Swap(ByRef V1 As Object, ByRef V2 As Object)
         Dim V As Object
-        V = CObj(V1) : V1 = CObj(V2) : V2 = CObj(V)
+        V = V1 : V1 = V2 : V2 = V
     End Sub
 End Module

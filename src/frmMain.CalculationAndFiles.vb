@@ -681,8 +681,6 @@ Partial Public Class frmMain
             Dim pct As ScalePictureBox
             pct = sender
             pct.Focus()
-            Dim Sx1 As Single = pct.X
-            Dim Sy1 As Single = pct.Y
 
             Dim dx, dy As Single
             dx = e.X - DownX
@@ -861,12 +859,7 @@ Partial Public Class frmMain
         ' The current bounds are reapplied for the new client size, but not while the window is
         ' minimized.
         If Pict.Visible = True And Me.WindowState <> FormWindowState.Minimized Then
-            Dim Sx1 As Single = Pict.ScaleX1
-            Dim Sx2 As Single = Pict.ScaleX2
-            Dim Sy1 As Single = Pict.ScaleY1
-            Dim Sy2 As Single = Pict.ScaleY2
-
-            Call Pict.ZoomScale(Sx1, Sy1, Sx2, Sy2)
+            Call Pict.ZoomScale(Pict.ScaleX1, Pict.ScaleY1, Pict.ScaleX2, Pict.ScaleY2)
 
             RefreshFlg = True
             Me.Refresh()

@@ -84,7 +84,6 @@ Partial Public Class frmMain
 				.a(1) = NumTextBoxA1.Value
 				.a(2) = NumTextBoxA2.Value
 				.a(3) = NumTextBoxA3.Value
-				Item_Data(ComboBox5)
 				.T_Num = Item_Data(ComboBox5)
 				If ComboBox7.SelectedIndex >= 0 Then
 					.Pattern = Combo7_Item(ComboBox7.SelectedIndex)
@@ -441,7 +440,6 @@ LABEL_EXIT:
 				ElseIf wColType = 3 Then
 					bH = MemList(.ColIndex).D
 					hH = MemList(.ColIndex).D
-					Dim T As Single = MemList(.ColIndex).T
 				End If
 			End If
 			If PatternChg Then
@@ -549,7 +547,7 @@ LABEL_EXIT:
 						' and H=400, the result is (300+400)/2 = 350.
 						Select Case wColType
 							Case 1 'H
-								Dim bolt_pattern As Short = CType(.Pattern, Short)
+								Dim bolt_pattern As Short = .Pattern
 								.D_PosY = -1
 								If bolt_pattern = 1 Then
 									ComboBox5.Items.Add(New ModuleControl.ItemData("1本", 1))
@@ -575,7 +573,7 @@ LABEL_EXIT:
 									NumTextBoxD.Text = ((.Y(1) + .Y(2) + .Y(3) + hH) / 2).ToString
 								End If
 							Case 2, 3
-								Dim bolt_pattern As Short = CType(.Pattern, Short)
+								Dim bolt_pattern As Short = .Pattern
 								.D_PosY = -1
 								If bolt_pattern = 6 Or bolt_pattern = 10 Then
 									ComboBox5.Items.Add(New ModuleControl.ItemData("1本", 1))
@@ -640,7 +638,7 @@ LABEL_EXIT:
 		If sender.enabled = False Then Exit Sub
 		If SelectColBaseIndex < 1 Then Exit Sub
 		If ComboBox3.SelectedIndex < 0 Then Exit Sub
-		Dim Index As Single = CType(ComboBox3.SelectedItem, ModuleControl.ItemData).ID
+		Dim Index As Integer = CType(ComboBox3.SelectedItem, ModuleControl.ItemData).ID
 
 		Dim wfai As Single = 8 * BoltList(Index).d
 		' The anchor length is only raised, never lowered, to the 8d minimum. For d=20 the minimum
@@ -653,7 +651,7 @@ LABEL_EXIT:
 
 		With ColBase(SelectColBaseIndex).Bolt
 			'アンカーインデックス
-			.Index = CType(Index, Short)
+			.Index = Index
 			'直径
 			.Fai = BoltList(Index).d
 			'長さ

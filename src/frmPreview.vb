@@ -476,7 +476,7 @@ Public Class frmPreview
                 PrintTextR(M, L3, TU)
                 TU += TextHeight(M)
 
-                M = .A_Yoyu.ToString("###,###0.000").ToString
+                M = .A_Yoyu.ToString("###,###0.000")
                 PrintTextR(M, L3, TU)
                 TU += TextHeight(M)
 

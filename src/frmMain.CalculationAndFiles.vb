@@ -226,9 +226,8 @@ Partial Public Class frmMain
         Dim Edtf As Boolean
         If EditData And DataFile <> "" Then
             Dim R As Integer
-            ' OkCancel Or AbortRetryIgnore is the value of YesNoCancel, so the box shows Yes, No
-            ' and Cancel. No continues without saving, and Cancel aborts.
-            R = MsgBox("データが更新されていますが、保存しますか？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, "データ保存確認")
+            ' No continues without saving, and Cancel aborts.
+            R = MsgBox("データが更新されていますが、保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "データ保存確認")
             If R = MsgBoxResult.Yes Then
                 '上書き保存
                 DataFileIO("O", DataFile)
@@ -291,7 +290,7 @@ Partial Public Class frmMain
             Dim R As Integer
             ' This uses the same Yes/No/Cancel combination as for a new file: No opens another
             ' file without saving.
-            R = MsgBox("データが更新されていますが、保存しますか？", MsgBoxStyle.OkCancel Or MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.Question, "データ保存確認")
+            R = MsgBox("データが更新されていますが、保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "データ保存確認")
             If R = MsgBoxResult.Yes Then
                 '上書き保存
                 DataFileIO("O", DataFile)

@@ -19,7 +19,7 @@ Partial Public Class frmMain
 			' case-sensitive.
 			For i As Short = 1 To ColBaseNum
 				If wStr = ColBase(i).Name Then
-					MsgBox("(" & wStr & ")既に同名の符号が有ります。", 48, "追加") : wStr = ""
+					MsgBox("(" & wStr & ")既に同名の符号が有ります。", MsgBoxStyle.Exclamation, "追加") : wStr = ""
 				End If
 			Next
 		Loop Until wStr <> ""
@@ -665,7 +665,7 @@ LABEL_EXIT:
 		' stores that grade.
 		If Idx_Kyodo = 2 Then
 			If BoltList(Index).la(Idx_Kyodo) <= 0 Then
-				MsgBox(BoltList(Index).Name & "の強度はSNR400Bのみです。", 48, "ボルト強度選択")
+				MsgBox(BoltList(Index).Name & "の強度はSNR400Bのみです。", MsgBoxStyle.Exclamation, "ボルト強度選択")
 				ComboBox1.SelectedIndex = 0
 			End If
 		End If

@@ -71,11 +71,6 @@ Partial Public Class frmMain
 
     'コンボボックス用アイテム
     Private Combo7_Item As Integer()
-    ''' <summary>
-    ''' Combo7_Item and Combo7_Keys are declared without bounds, so both stay Nothing until
-    ''' assigned. Reading Length on either, or indexing either, before then throws
-    ''' NullReferenceException.
-    ''' </summary>
     Private Combo7_Keys As String()
 
     'リストアイテム
@@ -83,23 +78,11 @@ Partial Public Class frmMain
 
     '制御用
     Private Mototext As Single
-    ''' <summary>
-    ''' Mototext and LbLow are Single, so they start at 0 and keep only about seven significant
-    ''' digits. Under Option Strict On, a Double can be stored here only through an explicit
-    ''' conversion, which may round it.
-    ''' </summary>
     Private LbLow As Single
 
     '---//入力コントロール時の座標系入れ替え用      2018-09-27
     Private DownSw As Boolean
-    ''' <summary>
-    ''' DownSw starts as False and DownX starts at 0. A read before the first assignment gets these
-    ''' defaults.
-    ''' </summary>
     Private DownX As Single
-    ''' <summary>
-    ''' DownY also starts at 0 until assigned.
-    ''' </summary>
     Private DownY As Single
 
     '---//寸法表示      2018-10-25
@@ -113,10 +96,6 @@ Partial Public Class frmMain
     ''' stay below the length of both ClickX and ClickY.
     ''' </summary>
     Private ClickNum As Integer
-    ''' <summary>
-    ''' MesureMode is Nothing until set, so calling a member on it before then throws
-    ''' NullReferenceException.
-    ''' </summary>
     Private MesureMode As String
 
 End Class

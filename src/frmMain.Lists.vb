@@ -630,15 +630,12 @@ L_EXIT:
                             ElseIf txtBox.Name = "NumTextBoxX" Then
                                 .X = txtBox.Value
                             ElseIf txtBox.Name = "NumTextBoxY1" Then
-                                .Y(1) = txtBox.Value
                                 ' A change to a Y value refills the ComboBox5 items for this base.
-                                Combobox5_Items(SelectColBaseIndex)
+                                If .Y(1) <> CSng(txtBox.Value) Then .Y(1) = txtBox.Value : Combobox5_Items(SelectColBaseIndex)
                             ElseIf txtBox.Name = "NumTextBoxY2" Then
-                                .Y(2) = txtBox.Value
-                                Combobox5_Items(SelectColBaseIndex)
+                                If .Y(2) <> CSng(txtBox.Value) Then .Y(2) = txtBox.Value : Combobox5_Items(SelectColBaseIndex)
                             ElseIf txtBox.Name = "NumTextBoxY3" Then
-                                .Y(3) = txtBox.Value
-                                Combobox5_Items(SelectColBaseIndex)
+                                If .Y(3) <> CSng(txtBox.Value) Then .Y(3) = txtBox.Value : Combobox5_Items(SelectColBaseIndex)
                             ElseIf txtBox.Name = "NumTextBoxA1" Then
                                 .a(1) = txtBox.Value
                             ElseIf txtBox.Name = "NumTextBoxA2" Then

@@ -103,7 +103,9 @@ Public Class EditTests
         SetSampleProject()
         ColBase(1).Bolt.T_Num = 4
         Using frm As frmMain = OpenFromRecentFiles(Path)
+            frm.NumTextBoxY1.Text = "90"
             Fire(frm.NumTextBoxY1, "OnValidated")
+            Assert.Equal("120", frm.NumTextBoxD.Text)
             Assert.Equal("4本", frm.ComboBox5.Text)
             Assert.Equal(4, ColBase(1).Bolt.T_Num)
 

@@ -33,6 +33,9 @@ Public Class ProjectTests
         Using frm As frmMain = OpenFromRecentFiles(Path)
             Assert.Equal("-", frm.NumTextBoxX.Text)
             frm.ComboBox6.SelectedIndex = 2
+            ' A D typed by hand outlives the validation of every box on close.
+            frm.NumTextBoxD.Text = "130"
+            Fire(frm.NumTextBoxD, "OnValidated")
             WhenShown(Of Form)(Sub(confirm)
                                    WhenShown(Of Form)(Sub(save) save.AcceptButton.PerformClick())
                                    confirm.AcceptButton.PerformClick()
@@ -45,6 +48,7 @@ Public Class ProjectTests
         Assert.Equal(IO.Path.GetDirectoryName(Path), DataPath)
         DataFileIO("I", Path)
         Assert.Equal(24, ColBase(1).RC.FC)
+        Assert.Equal(130.0F, ColBase(1).Bolt.D)
     End Sub
 
     <Fact>
